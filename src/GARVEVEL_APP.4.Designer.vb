@@ -1,0 +1,63 @@
+Partial Class GARVEVEL_APP
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents CheckBox_Y_MagorGrid As System.Windows.Forms.CheckBox
+    Friend WithEvents Label_Ymin As System.Windows.Forms.Label
+    Friend WithEvents Button_Reset As System.Windows.Forms.Button
+    Friend WithEvents CheckBox_Y_MinorGrid As System.Windows.Forms.CheckBox
+    Friend WithEvents Button_Clear_Input_output As System.Windows.Forms.Button
+    Friend WithEvents Button_Save As System.Windows.Forms.Button
+    Friend WithEvents CheckBox_CHA As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_CHT As System.Windows.Forms.CheckBox
+    Friend WithEvents Label_R3 As System.Windows.Forms.Label
+    Friend WithEvents Label_R6 As System.Windows.Forms.Label
+    Friend WithEvents Label_R10 As System.Windows.Forms.Label
+    Friend WithEvents Button_Open As System.Windows.Forms.Button
+    Friend WithEvents Label_R11 As System.Windows.Forms.Label
+    Friend WithEvents Button_Image As System.Windows.Forms.Button
+    Friend WithEvents Label_R2 As System.Windows.Forms.Label
+    Friend WithEvents Label_R9 As System.Windows.Forms.Label
+    Friend WithEvents Label_Xmin As System.Windows.Forms.Label
+    Friend WithEvents RadioButton_DL_Data As System.Windows.Forms.RadioButton
+    Friend WithEvents Button_Apply As System.Windows.Forms.Button
+    Friend WithEvents Label_Xmax As System.Windows.Forms.Label
+    Friend WithEvents RadioButton_Real_Time As System.Windows.Forms.RadioButton
+    Friend WithEvents Label_R1 As System.Windows.Forms.Label
+    Friend WithEvents Button_GLCD_THRUST_STAND As System.Windows.Forms.Button
+    Friend WithEvents RadioButton_Off_Line As System.Windows.Forms.RadioButton
+    Friend WithEvents Label_R7 As System.Windows.Forms.Label
+    Friend WithEvents Button_Plot As System.Windows.Forms.Button
+    Friend WithEvents ShapeContainer2 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Friend WithEvents RectangleShape10 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+    Friend WithEvents RectangleShape9 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+    Friend WithEvents RectangleShape8 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+    Friend WithEvents RectangleShape7 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+    Friend WithEvents RectangleShape6 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+    Friend WithEvents RectangleShape5 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+    Friend WithEvents RectangleShape4 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+    Friend WithEvents RectangleShape3 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+    Friend WithEvents RectangleShape2 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+    Friend WithEvents RectangleShape1 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents CheckBox_T6_SUMMARY As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_T4_SUMMARY As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_T2_SUMMARY As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_T8_SUMMARY As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_T5_SUMMARY As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_T3_SUMMARY As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_T1_SUMMARY As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_T7_SUMMARY As System.Windows.Forms.CheckBox
+    Friend WithEvents Label_Mgr_T1_SUMMARY As System.Windows.Forms.Label
+    Friend WithEvents Label_Isp_T1_SUMMARY As System.Windows.Forms.Label
+    Friend WithEvents Label_Ito_T1_SUMMARY As System.Windows.Forms.Label
+    Friend WithEvents Label_Tburn_T1_SUMMARY As System.Windows.Forms.Label
+    Friend WithEvents Label_Favg_T1_SUMMARY As System.Windows.Forms.Label
+    Friend WithEvents Label_Fmax_T1_SUMMARY As System.Windows.Forms.Label
+    Friend WithEvents Label117 As System.Windows.Forms.Label
+    Friend WithEvents ShapeContainer10 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Friend WithEvents RectangleShape14 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+    Friend WithEvents RectangleShape13 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+    Friend WithEvents RectangleShape12 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+    Friend WithEvents RectangleShape11 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+
+End Class
