@@ -19,6 +19,23 @@ Partial Public Class GARVEVEL_APP
     Dim y As Double
     Dim T2_y_min_abs As Double
     Dim T2_y_max_abs As Double
+    Dim fmax_value As Double
+    Dim fmax_time As Double
+    Dim f_end_time As Double
+    Dim ito As Double
+    Dim isp As Double
+    Dim mgr As Double
+    Dim mgr_start As Double
+    Dim mgr_end As Double
+    Dim tburn As Double
+    Dim waiver As Double
+    Dim steady_state As Double
+    Dim motor_level As String
+    Dim x_min As Integer
+    Dim x_max As Integer
+    Dim y1, y2, y3, y4, y5, y6, y7, y8, y9, y10 As Double
+    Dim CH2_y_min_abs, CH3_y_min_abs, CH4_y_min_abs, CH5_y_min_abs As Double
+    Dim CH2_y_max_abs, CH3_y_max_abs, CH4_y_max_abs, CH5_y_max_abs As Double
 
 #Region "TAB 1"
     ''' <summary>

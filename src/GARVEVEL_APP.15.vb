@@ -10,6 +10,7 @@ Partial Public Class GARVEVEL_APP
     Dim T4_y_min_abs As Double
     Dim T4_y_max_abs As Double
 
+    Friend WithEvents TabPage6 As System.Windows.Forms.TabPage
     Friend WithEvents Chart_T4 As System.Windows.Forms.DataVisualization.Charting.Chart
     Friend WithEvents CheckBox_INCREMENTAL_T4 As System.Windows.Forms.CheckBox
     Friend WithEvents CheckBox_WAIVER_T4 As System.Windows.Forms.CheckBox

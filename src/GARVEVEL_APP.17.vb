@@ -15,6 +15,7 @@ Partial Public Class GARVEVEL_APP
     Private T5_y_min_abs As Double
     Private T5_y_max_abs As Double
 
+    Friend WithEvents TabPage7 As System.Windows.Forms.TabPage
     Friend WithEvents Chart_T5 As System.Windows.Forms.DataVisualization.Charting.Chart
     Friend WithEvents CheckBox_INCREMENTAL_T5 As System.Windows.Forms.CheckBox
     Friend WithEvents CheckBox_WAIVER_T5 As System.Windows.Forms.CheckBox
@@ -53,6 +54,10 @@ Partial Public Class GARVEVEL_APP
     Friend WithEvents CheckBox_CHB_T5 As System.Windows.Forms.CheckBox
     Friend WithEvents CheckBox_CHA_T5 As System.Windows.Forms.CheckBox
     Friend WithEvents CheckBox_CHT_T5 As System.Windows.Forms.CheckBox
+    Friend WithEvents Button_RESET_T5 As System.Windows.Forms.Button
+    Friend WithEvents Button_IMG_T5 As System.Windows.Forms.Button
+    Friend WithEvents Button_OPEN_T5 As System.Windows.Forms.Button
+    Friend WithEvents Button_PLOT_T5 As System.Windows.Forms.Button
 
 #Region "TEST FIRE 4 HIDDEN SERIES EVENT HANDLERS"
 

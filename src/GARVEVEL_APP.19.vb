@@ -53,6 +53,10 @@ Partial Public Class GARVEVEL_APP
     Friend WithEvents CheckBox_CHB_T6 As System.Windows.Forms.CheckBox
     Friend WithEvents CheckBox_CHA_T6 As System.Windows.Forms.CheckBox
     Friend WithEvents CheckBox_CHT_T6 As System.Windows.Forms.CheckBox
+    Friend WithEvents Button_RESET_T6 As System.Windows.Forms.Button
+    Friend WithEvents Button_IMG_T6 As System.Windows.Forms.Button
+    Friend WithEvents Button_OPEN_T6 As System.Windows.Forms.Button
+    Friend WithEvents Button_PLOT_T6 As System.Windows.Forms.Button
 #End Region
 
 #Region "ENG"

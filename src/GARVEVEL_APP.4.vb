@@ -359,6 +359,22 @@ Partial Public Class GARVEVEL_APP
 
     End Sub
 
+    ''' <summary>
+    ''' Empties the ENG tab's boxes and its curve; every ENG button calls it before filling the tab.
+    ''' </summary>
+    Public Sub ResetEng()
+        TextBox_ENG_CODE.Clear()
+        TextBox_ENG_DIAMETER.Clear()
+        TextBox_ENG_LENGTH.Clear()
+        TextBox_ENG_DELAYS.Clear()
+        TextBox_ENG_MGR.Clear()
+        TextBox_ENG_MMO.Clear()
+        TextBox_ENG_MAN.Clear()
+        TextBox_ENG_NOTES.Clear()
+        TextBox_ENG_DATA.Clear()
+        Chart_ENG.Series("ENG").Points.Clear()
+    End Sub
+
     Public Sub PassBuffer()
 
         ' ReDim without Preserve gives a zeroed array the same size as BufferIn.

@@ -27,6 +27,15 @@ Partial Public Class GARVEVEL_APP
     Private coefc As Double
     Private coeft As Double
 
+    Private SaveString As String
+    Private temp_string_array As String()
+    Private myPort As String()
+    Private objMutex As System.Threading.Mutex
+    Private pHandle1 As Integer
+    Private HID_Connected As Integer
+
+    Delegate Sub SetTextCallback(ByVal [text] As String)
+
     ''' <summary>
     ''' Handles one line received over HID, held in TempBuffer as ASCII. The raw text is echoed to
     ''' the input box before any filtering, so skipped lines still appear there.

@@ -1,0 +1,107 @@
+' Test helper: runs the form on one thread with its own message loop, as the program does, and
+' answers the message boxes and file dialogs that the form's handlers open.
+Imports System.Collections.Concurrent
+Imports System.IO
+Imports System.Runtime.ExceptionServices
+Imports System.Threading
+
+Public Module Ui
+    Private ReadOnly work As New BlockingCollection(Of Action)
+    Private ReadOnly worker As Thread = StartWorker()
+
+    Private Function StartWorker() As Thread
+        Dim t As New Thread(Sub()
+                                For Each job In work.GetConsumingEnumerable()
+                                    job()
+                                Next
+                            End Sub)
+        t.IsBackground = True
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        Return t
+    End Function
+
+    ''' <summary>Runs a test body on the form thread, in a fresh current folder.</summary>
+    Public Sub Run(body As Action)
+        Dim failure As ExceptionDispatchInfo = Nothing
+        Dim done As New ManualResetEventSlim()
+        work.Add(Sub()
+                     Dim folder = Path.Combine(Path.GetTempPath(), "garvevel-" & Guid.NewGuid().ToString("N"))
+                     Directory.CreateDirectory(folder)
+                     Directory.SetCurrentDirectory(folder)
+                     Try
+                         body()
+                     Catch ex As Exception
+                         failure = ExceptionDispatchInfo.Capture(ex)
+                     Finally
+                         For Each f In Application.OpenForms.Cast(Of Form)().ToList()
+                             f.Close()
+                             f.Dispose()
+                         Next
+                         done.Set()
+                     End Try
+                 End Sub)
+        done.Wait()
+        If failure IsNot Nothing Then failure.Throw()
+    End Sub
+
+    ''' <summary>Creates and shows the form as the program starts it: New, then Load.</summary>
+    Public Function OpenForm() As GARVEVEL_APP
+        Dim form As New GARVEVEL_APP()
+        form.Show()
+        Pump(100)
+        Return form
+    End Function
+
+    Public Sub Pump(milliseconds As Integer)
+        Pump(Function() False, milliseconds)
+    End Sub
+
+    ''' <summary>Lets the message loop run until the condition holds or the time is up.</summary>
+    Public Function Pump(condition As Func(Of Boolean), milliseconds As Integer) As Boolean
+        Dim until = DateTime.Now.AddMilliseconds(milliseconds)
+        Do
+            Application.DoEvents()
+            If condition() Then Return True
+            Thread.Sleep(5)
+        Loop While DateTime.Now < until
+        Return condition()
+    End Function
+
+    ''' <summary>Answers the next dialog that opens over the form: a message box by the button
+    ''' named reply, or a file dialog by typing path into it. Returns what the dialog said.</summary>
+    Public Function Answer(reply As String, Optional path As String = Nothing) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler timer.Tick,
+            Sub()
+                Dim dialog = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) Not TypeOf f Is GARVEVEL_APP AndAlso f.Visible)
+                If dialog Is Nothing Then Return
+                timer.Stop()
+                seen.Add(dialog.Text)
+                Dim message = dialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                If message IsNot Nothing Then seen.Add(message.GetValue(dialog))
+                Dim controls = All(dialog)
+                If path IsNot Nothing Then
+                    Dim box = controls.First(Function(c) TypeOf c Is ComboBox AndAlso c.Visible AndAlso c.Enabled AndAlso TypeOf c.Parent Is Form)
+                    box.Text = path
+                End If
+                DirectCast(controls.First(Function(c) TypeOf c Is Button AndAlso c.Text.Replace("&", "") = reply), Button).PerformClick()
+            End Sub
+        timer.Start()
+        Return seen
+    End Function
+
+    Private Function All(parent As Control) As List(Of Control)
+        Dim found As New List(Of Control)
+        For Each c As Control In parent.Controls
+            found.Add(c)
+            found.AddRange(All(c))
+        Next
+        Return found
+    End Function
+
+    Public Function Sample() As String
+        Return IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "sample_test.txt"))
+    End Function
+End Module
