@@ -34,6 +34,7 @@ Public Module Ui
                      Catch ex As Exception
                          failure = ExceptionDispatchInfo.Capture(ex)
                      Finally
+                         Stand(Nothing)
                          For Each f In Application.OpenForms.Cast(Of Form)().ToList()
                              f.Close()
                              f.Dispose()
@@ -44,6 +45,30 @@ Public Module Ui
         done.Wait()
         If failure IsNot Nothing Then failure.Throw()
     End Sub
+
+    ''' <summary>Plugs the stand stand-in in with a data file (Nothing unplugs it) for the next form.</summary>
+    Public Sub Stand(file As String, Optional live As Boolean = False, Optional delayMs As Integer = 0)
+        Environment.SetEnvironmentVariable("GARVEVEL_STAND_FILE", file)
+        Environment.SetEnvironmentVariable("GARVEVEL_STAND_LIVE", If(live, "1", Nothing))
+        Environment.SetEnvironmentVariable("GARVEVEL_STAND_DELAY_MS", delayMs.ToString())
+    End Sub
+
+    ''' <summary>The sample file's samples converted as the stand's coefficients say:
+    ''' row;time;A;B;C;T.</summary>
+    Public Function Converted(file As String) As String()
+        Dim lines = IO.File.ReadAllLines(file).Where(Function(l) l <> "" AndAlso Not l.StartsWith("'")).ToArray()
+        Dim coef = lines(0).Split(";"c)
+        Return lines.Skip(2).TakeWhile(Function(l) l <> "END").Select(
+            Function(l, k)
+                Dim f = l.Split(";"c)
+                Dim force = Function(c As Integer) Math.Round(CDbl(f(c)) * CDbl(coef(c)) * 0.00980665, 2).ToString()
+                Return String.Join(";", (k + 1).ToString(), f(0), force(1), force(2), force(3), Math.Round(CDbl(f(4)) / CDbl(coef(4)), 2).ToString())
+            End Function).ToArray()
+    End Function
+
+    Public Function Rows(box As TextBox) As String()
+        Return box.Lines.Where(Function(l) l <> "").ToArray()
+    End Function
 
     ''' <summary>Creates and shows the form as the program starts it: New, then Load.</summary>
     Public Function OpenForm() As GARVEVEL_APP
