@@ -147,7 +147,7 @@ Partial Public Class GARVEVEL_APP
         g.CopyFromScreen(Me.Location.X, Me.Location.Y, 0, 0, Me.Size, CopyPixelOperation.SourceCopy)
         ' Date and time parts are not zero-padded. Two captures in the same second share a
         ' name, so the later one overwrites the earlier.
-        Screenshot.Save(Directory.GetCurrentDirectory + "\GLCD_THRUST_STAND_T2_" + System.DateTime.Now.Year.ToString + "_" + System.DateTime.Now.Month.ToString + "_" + System.DateTime.Now.Day.ToString + "_" + System.DateTime.Now.Hour.ToString + "_" + System.DateTime.Now.Minute.ToString + "_" + System.DateTime.Now.Second.ToString + ".png", System.Drawing.Imaging.ImageFormat.Png)
+        Screenshot.Save(Directory.GetCurrentDirectory + IO.Path.DirectorySeparatorChar + "GLCD_THRUST_STAND_T2_" + System.DateTime.Now.Year.ToString + "_" + System.DateTime.Now.Month.ToString + "_" + System.DateTime.Now.Day.ToString + "_" + System.DateTime.Now.Hour.ToString + "_" + System.DateTime.Now.Minute.ToString + "_" + System.DateTime.Now.Second.ToString + ".png", System.Drawing.Imaging.ImageFormat.Png)
         Process.Start("explorer.exe", Directory.GetCurrentDirectory)
     End Sub
 

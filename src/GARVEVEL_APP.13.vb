@@ -139,7 +139,7 @@ Partial Public Class GARVEVEL_APP
         ' other.
         Bmp.Save(
                   Directory.GetCurrentDirectory +
-                  "\GLCD_THRUST_STAND_T3_" +
+                  IO.Path.DirectorySeparatorChar + "GLCD_THRUST_STAND_T3_" +
                   Date.Now.Year.ToString + "_" +
                   Date.Now.Month.ToString + "_" +
                   Date.Now.Day.ToString + "_" +

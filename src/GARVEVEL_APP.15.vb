@@ -166,7 +166,7 @@ Partial Public Class GARVEVEL_APP
         graphic.CopyFromScreen(Location.X, Location.Y, 0, 0, Size, CopyPixelOperation.SourceCopy)
         ' Date parts are not zero-padded, so month 3 and minute 7 appear as "3" and "7" and names
         ' do not sort by time.
-        screenBitmap.Save(Directory.GetCurrentDirectory() & "\" & "GLCD_THRUST_STAND_T4_" & DateTime.Now.Year & "_" & DateTime.Now.Month & "_" & DateTime.Now.Day & "_" & DateTime.Now.Hour & "_" & DateTime.Now.Minute & "_" & DateTime.Now.Second & ".png", Imaging.ImageFormat.Png)
+        screenBitmap.Save(Directory.GetCurrentDirectory() & IO.Path.DirectorySeparatorChar & "GLCD_THRUST_STAND_T4_" & DateTime.Now.Year & "_" & DateTime.Now.Month & "_" & DateTime.Now.Day & "_" & DateTime.Now.Hour & "_" & DateTime.Now.Minute & "_" & DateTime.Now.Second & ".png", Imaging.ImageFormat.Png)
         Process.Start("explorer.exe", Directory.GetCurrentDirectory())
     End Sub
 

@@ -217,7 +217,7 @@ Partial Public Class GARVEVEL_APP
         graphicsImage.CopyFromScreen(Me.Location.X, Me.Location.Y, 0, 0, Me.Size, CopyPixelOperation.SourceCopy)
         ' Date parts are not zero-padded, so month 3 gives "_3_" and names don't sort by time as
         ' text. The current directory can be the folder last browsed in the open dialog.
-        Bmp_T5.Save(Directory.GetCurrentDirectory & "\GLCD_THRUST_STAND_T5_" & DateTime.Now.Year & "_" & DateTime.Now.Month & "_" & DateTime.Now.Day & "_" & DateTime.Now.Hour & "_" & DateTime.Now.Minute & "_" & DateTime.Now.Second & ".png", System.Drawing.Imaging.ImageFormat.Png)
+        Bmp_T5.Save(Directory.GetCurrentDirectory & IO.Path.DirectorySeparatorChar & "GLCD_THRUST_STAND_T5_" & DateTime.Now.Year & "_" & DateTime.Now.Month & "_" & DateTime.Now.Day & "_" & DateTime.Now.Hour & "_" & DateTime.Now.Minute & "_" & DateTime.Now.Second & ".png", System.Drawing.Imaging.ImageFormat.Png)
 
         System.Diagnostics.Process.Start("explorer.exe", System.IO.Directory.GetCurrentDirectory)
     End Sub

@@ -192,7 +192,7 @@ Partial Public Class GARVEVEL_APP
         graph.CopyFromScreen(Me.Location.X, Me.Location.Y, 0, 0, Me.Size, CopyPixelOperation.SourceCopy)
         ' Date parts are not zero-padded and resolve only to the second. Two captures in the same
         ' second use the same file name.
-        img.Save(Directory.GetCurrentDirectory() & "\" & "GLCD_THRUST_STAND_T6_" & System.DateTime.Now.Year & "_" & System.DateTime.Now.Month & "_" & System.DateTime.Now.Day & "_" & System.DateTime.Now.Hour & "_" & System.DateTime.Now.Minute & "_" & System.DateTime.Now.Second & ".png", Imaging.ImageFormat.Png)
+        img.Save(Directory.GetCurrentDirectory() & IO.Path.DirectorySeparatorChar & "GLCD_THRUST_STAND_T6_" & System.DateTime.Now.Year & "_" & System.DateTime.Now.Month & "_" & System.DateTime.Now.Day & "_" & System.DateTime.Now.Hour & "_" & System.DateTime.Now.Minute & "_" & System.DateTime.Now.Second & ".png", Imaging.ImageFormat.Png)
         System.Diagnostics.Process.Start("explorer.exe", Directory.GetCurrentDirectory())
     End Sub
 #End Region

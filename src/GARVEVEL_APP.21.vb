@@ -136,7 +136,7 @@ Partial Public Class GARVEVEL_APP
         Drawing.CopyFromScreen(Location.X, Location.Y, 0, 0, Size, CopyPixelOperation.SourceCopy)
         ' The date fields are not zero-padded, so file names do not sort by time. Two shots taken
         ' in the same second use the same name.
-        ScreenLayer.Save(Directory.GetCurrentDirectory & "\GLCD_THRUST_STAND_T7_" & Date.Now.Year & "_" & Date.Now.Month & "_" & Date.Now.Day & "_" & Date.Now.Hour & "_" & Date.Now.Minute & "_" & Date.Now.Second & ".png", System.Drawing.Imaging.ImageFormat.Png)
+        ScreenLayer.Save(Directory.GetCurrentDirectory & IO.Path.DirectorySeparatorChar & "GLCD_THRUST_STAND_T7_" & Date.Now.Year & "_" & Date.Now.Month & "_" & Date.Now.Day & "_" & Date.Now.Hour & "_" & Date.Now.Minute & "_" & Date.Now.Second & ".png", System.Drawing.Imaging.ImageFormat.Png)
         System.Diagnostics.Process.Start("explorer.exe", Directory.GetCurrentDirectory)
     End Sub
 

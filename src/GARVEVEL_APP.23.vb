@@ -148,7 +148,7 @@ Partial Public Class GARVEVEL_APP
         ' window with its border, plus any window lying on top of it.
         g.CopyFromScreen(Location.X, Location.Y, 0, 0, Size, CopyPixelOperation.SourceCopy)
         ' plot:
-        imageToSave.Save(IO.Directory.GetCurrentDirectory & "\GLCD_THRUST_STAND_T8_" & Date.Now.Year & "_" & Date.Now.Month & "_" & Date.Now.Day & "_" & Date.Now.Hour & "_" & Date.Now.Minute & "_" & Date.Now.Second & ".png", System.Drawing.Imaging.ImageFormat.Png)
+        imageToSave.Save(IO.Directory.GetCurrentDirectory & IO.Path.DirectorySeparatorChar & "GLCD_THRUST_STAND_T8_" & Date.Now.Year & "_" & Date.Now.Month & "_" & Date.Now.Day & "_" & Date.Now.Hour & "_" & Date.Now.Minute & "_" & Date.Now.Second & ".png", System.Drawing.Imaging.ImageFormat.Png)
         ' Opens the folder the image was just saved to.
         Process.Start("explorer.exe", IO.Directory.GetCurrentDirectory)
     End Sub

@@ -269,7 +269,7 @@ Partial Public Class GARVEVEL_APP
 
         ' Date parts are not zero-padded, and two captures in the same second get the same name,
         ' so the second overwrites the first.
-        bm.Save(Directory.GetCurrentDirectory() + "\GLCD_THRUST_STAND_" + CStr(Date.Now.Year) + "_" + CStr(Date.Now.Month) + "_" + CStr(Date.Now.Day) + "_" + CStr(Date.Now.Hour) + "_" + CStr(Date.Now.Minute) + "_" + CStr(Date.Now.Second) + ".png", System.Drawing.Imaging.ImageFormat.Png)
+        bm.Save(Directory.GetCurrentDirectory() + IO.Path.DirectorySeparatorChar + "GLCD_THRUST_STAND_" + CStr(Date.Now.Year) + "_" + CStr(Date.Now.Month) + "_" + CStr(Date.Now.Day) + "_" + CStr(Date.Now.Hour) + "_" + CStr(Date.Now.Minute) + "_" + CStr(Date.Now.Second) + ".png", System.Drawing.Imaging.ImageFormat.Png)
 
         Process.Start("explorer.exe", Directory.GetCurrentDirectory())
 

@@ -43,7 +43,7 @@ Partial Public Class GARVEVEL_APP
         ' Time fields are not zero-padded, so names do not sort in time order, and two saves
         ' within the same second overwrite each other. The current directory can be changed by a
         ' file dialog.
-        img.Save(Directory.GetCurrentDirectory + "\" + "GLCD_THRUST_STAND_" + "T1_" + System.DateTime.Now.Year.ToString + "_" + System.DateTime.Now.Month.ToString + "_" + System.DateTime.Now.Day.ToString + "_" + System.DateTime.Now.Hour.ToString + "_" + System.DateTime.Now.Minute.ToString + "_" + System.DateTime.Now.Second.ToString + ".png", ImageFormat.Png)
+        img.Save(Directory.GetCurrentDirectory + IO.Path.DirectorySeparatorChar + "GLCD_THRUST_STAND_" + "T1_" + System.DateTime.Now.Year.ToString + "_" + System.DateTime.Now.Month.ToString + "_" + System.DateTime.Now.Day.ToString + "_" + System.DateTime.Now.Hour.ToString + "_" + System.DateTime.Now.Minute.ToString + "_" + System.DateTime.Now.Second.ToString + ".png", ImageFormat.Png)
         System.Diagnostics.Process.Start("explorer.exe", Directory.GetCurrentDirectory)
 
     End Sub

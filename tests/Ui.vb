@@ -8,6 +8,7 @@ Imports System.Threading
 Public Module Ui
     Private ReadOnly work As New BlockingCollection(Of Action)
     Private ReadOnly worker As Thread = StartWorker()
+    Private ReadOnly answers As New List(Of System.Windows.Forms.Timer)
 
     Private Function StartWorker() As Thread
         Dim t As New Thread(Sub()
@@ -35,6 +36,8 @@ Public Module Ui
                          failure = ExceptionDispatchInfo.Capture(ex)
                      Finally
                          Stand(Nothing)
+                         answers.ForEach(Sub(t) t.Dispose())
+                         answers.Clear()
                          For Each f In Application.OpenForms.Cast(Of Form)().ToList()
                              f.Close()
                              f.Dispose()
@@ -98,6 +101,7 @@ Public Module Ui
     Public Function Answer(reply As String, Optional path As String = Nothing) As List(Of String)
         Dim seen As New List(Of String)
         Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
+        answers.Add(timer)
         AddHandler timer.Tick,
             Sub()
                 Dim dialog = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) Not TypeOf f Is GARVEVEL_APP AndAlso f.Visible)
@@ -108,7 +112,8 @@ Public Module Ui
                 If message IsNot Nothing Then seen.Add(message.GetValue(dialog))
                 Dim controls = All(dialog)
                 If path IsNot Nothing Then
-                    Dim box = controls.First(Function(c) TypeOf c Is ComboBox AndAlso c.Visible AndAlso c.Enabled AndAlso TypeOf c.Parent Is Form)
+                    Dim caption = controls.First(Function(c) TypeOf c Is Label AndAlso c.Text = "File name:")
+                    Dim box = controls.Where(Function(c) c.GetType() Is GetType(ComboBox)).OrderBy(Function(c) Math.Abs(c.Top - caption.Top)).First()
                     box.Text = path
                 End If
                 DirectCast(controls.First(Function(c) TypeOf c Is Button AndAlso c.Text.Replace("&", "") = reply), Button).PerformClick()
@@ -124,6 +129,10 @@ Public Module Ui
             found.AddRange(All(c))
         Next
         Return found
+    End Function
+
+    Public Function Data(name As String) As String
+        Return IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", name)
     End Function
 
     Public Function Sample() As String
