@@ -1307,13 +1307,13 @@ Partial Public Class GARVEVEL_APP
             Label_Tburn_T1_SUMMARY.Visible = True
 
             'AUTOMATIC MINIMUM AND MAXIMUM Y-AXIS RANGE SET FOR T1
-            If TextBox_Ymin.Text <> "" Then
-                T1_y_min_abs = CDbl(TextBox_Ymin.Text)
+            If TextBox_Ymin_T1.Text <> "" Then
+                T1_y_min_abs = CDbl(TextBox_Ymin_T1.Text)
             Else
             End If
 
-            If TextBox_Ymax.Text <> "" Then
-                T1_y_max_abs = CDbl(TextBox_Ymax.Text)
+            If TextBox_Ymax_T1.Text <> "" Then
+                T1_y_max_abs = CDbl(TextBox_Ymax_T1.Text)
             Else
                 T1_y_max_abs = (fmax_value + 1)
                 T1_y_max_abs = T1_y_max_abs + T1_y_max_abs * 0.05
@@ -1507,13 +1507,13 @@ Partial Public Class GARVEVEL_APP
             Label_Tburn_T1_SUMMARY.Visible = True
 
             'AUTOMATIC MINIMUM AND MAXIMUM Y-AXIS RANGE SET FOR T1
-            If TextBox_Ymin.Text <> "" Then
-                T1_y_min_abs = CDbl(TextBox_Ymin.Text)
+            If TextBox_Ymin_T1.Text <> "" Then
+                T1_y_min_abs = CDbl(TextBox_Ymin_T1.Text)
             Else
             End If
 
-            If TextBox_Ymax.Text <> "" Then
-                T1_y_max_abs = CDbl(TextBox_Ymax.Text)
+            If TextBox_Ymax_T1.Text <> "" Then
+                T1_y_max_abs = CDbl(TextBox_Ymax_T1.Text)
             Else
                 T1_y_max_abs = (fmax_value + 1)
                 T1_y_max_abs = T1_y_max_abs + T1_y_max_abs * 0.05

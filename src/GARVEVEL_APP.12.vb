@@ -1320,13 +1320,13 @@ Partial Public Class GARVEVEL_APP
 
             ' This reads TextBox_Ymin and TextBox_Ymax, not the _T2 boxes. When the minimum box is
             ' blank, T2_y_min_abs keeps its value from before.
-            If TextBox_Ymin.Text <> "" Then
-                T2_y_min_abs = CDbl(TextBox_Ymin.Text)
+            If TextBox_Ymin_T2.Text <> "" Then
+                T2_y_min_abs = CDbl(TextBox_Ymin_T2.Text)
             Else
             End If
 
-            If TextBox_Ymax.Text <> "" Then
-                T2_y_max_abs = CDbl(TextBox_Ymax.Text)
+            If TextBox_Ymax_T2.Text <> "" Then
+                T2_y_max_abs = CDbl(TextBox_Ymax_T2.Text)
             Else
                 T2_y_max_abs = fmax_value + 1
                 T2_y_max_abs += T2_y_max_abs * 0.05
@@ -1516,15 +1516,15 @@ Partial Public Class GARVEVEL_APP
             Label_Ito_T2_SUMMARY.Visible = True
             Label_Tburn_T2_SUMMARY.Visible = True
 
-            ' Reads TextBox_Ymin and TextBox_Ymax, as channel C does. A blank minimum keeps
+            ' Reads TextBox_Ymin_T2 and TextBox_Ymax_T2, as channel C does. A blank minimum keeps
             ' T2_y_min_abs from earlier, possibly from channel C.
-            If TextBox_Ymin.Text <> "" Then
-                T2_y_min_abs = CDbl(TextBox_Ymin.Text)
+            If TextBox_Ymin_T2.Text <> "" Then
+                T2_y_min_abs = CDbl(TextBox_Ymin_T2.Text)
             Else
             End If
 
-            If TextBox_Ymax.Text <> "" Then
-                T2_y_max_abs = CDbl(TextBox_Ymax.Text)
+            If TextBox_Ymax_T2.Text <> "" Then
+                T2_y_max_abs = CDbl(TextBox_Ymax_T2.Text)
             Else
                 T2_y_max_abs = fmax_value + 1
                 T2_y_max_abs += T2_y_max_abs * 0.05

@@ -1233,13 +1233,13 @@ Partial Public Class GARVEVEL_APP
             Label_Ito_T3_SUMMARY.Visible = True
             Label_Tburn_T3_SUMMARY.Visible = True
             'SET y_min, y_max AND PLOT CHC DATA
-            If TextBox_Ymin.Text <> "" Then
-                ' With TextBox_Ymin empty, T3_y_min_abs keeps its current value, and AxisY.Minimum
+            If TextBox_Ymin_T3.Text <> "" Then
+                ' With TextBox_Ymin_T3 empty, T3_y_min_abs keeps its current value, and AxisY.Minimum
                 ' is not set in this section.
-                T3_y_min_abs = CDbl(TextBox_Ymin.Text)
+                T3_y_min_abs = CDbl(TextBox_Ymin_T3.Text)
             End If
-            If TextBox_Ymax.Text <> "" Then
-                T3_y_max_abs = CDbl(TextBox_Ymax.Text)
+            If TextBox_Ymax_T3.Text <> "" Then
+                T3_y_max_abs = CDbl(TextBox_Ymax_T3.Text)
             Else
                 ' Default top is (max+1)*1.05 of the raw CHC values.
                 T3_y_max_abs = fmax_value + 1
@@ -1409,13 +1409,13 @@ Partial Public Class GARVEVEL_APP
             Label_Ito_T3_SUMMARY.Visible = True
             Label_Tburn_T3_SUMMARY.Visible = True
             ' SET y_min, y_max AND PLOT CHT DATA
-            If TextBox_Ymin.Text <> "" Then
-                ' With TextBox_Ymin empty, T3_y_min_abs carries over from the previous section or
+            If TextBox_Ymin_T3.Text <> "" Then
+                ' With TextBox_Ymin_T3 empty, T3_y_min_abs carries over from the previous section or
                 ' call, and the axis minimum is not set here.
-                T3_y_min_abs = CDbl(TextBox_Ymin.Text)
+                T3_y_min_abs = CDbl(TextBox_Ymin_T3.Text)
             End If
-            If TextBox_Ymax.Text <> "" Then
-                T3_y_max_abs = CDbl(TextBox_Ymax.Text)
+            If TextBox_Ymax_T3.Text <> "" Then
+                T3_y_max_abs = CDbl(TextBox_Ymax_T3.Text)
             Else
                 T3_y_max_abs = fmax_value + 1
                 T3_y_max_abs = T3_y_max_abs + T3_y_max_abs * 0.05

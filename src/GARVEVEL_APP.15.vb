@@ -387,7 +387,7 @@ Partial Public Class GARVEVEL_APP
         End If
     End Sub
 
-    Private Sub TextBox_Ymin_T4_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Ymin_T4_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_Ymin_T4.TextChanged
         ' Unparsable text is ignored and the previous minimum stays. Empty text falls back to the
         ' stored minimum rounded to two places.
         If Not TextBox_Ymin_T4.Text = "" Then
@@ -402,7 +402,7 @@ Partial Public Class GARVEVEL_APP
         End If
     End Sub
 
-    Private Sub TextBox_Ymax_T4_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Ymax_T4_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_Ymax_T4.TextChanged
         ' This works like the minimum: bad text keeps the old maximum, and empty text restores the
         ' stored one.
         If Not TextBox_Ymax_T4.Text = "" Then

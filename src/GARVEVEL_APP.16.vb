@@ -1430,13 +1430,13 @@ Partial Public Class GARVEVEL_APP
             Label_Ito_T4_SUMMARY.Visible = True
             Label_Tburn_T4_SUMMARY.Visible = True
 
-            If TextBox_Ymin.Text <> "" Then
-                T4_y_min_abs = CDbl(TextBox_Ymin.Text)
+            If TextBox_Ymin_T4.Text <> "" Then
+                T4_y_min_abs = CDbl(TextBox_Ymin_T4.Text)
             Else
             End If
 
-            If TextBox_Ymax.Text <> "" Then
-                T4_y_max_abs = CDbl(TextBox_Ymax.Text)
+            If TextBox_Ymax_T4.Text <> "" Then
+                T4_y_max_abs = CDbl(TextBox_Ymax_T4.Text)
             Else
                 T4_y_max_abs = fmax_value + 1
                 T4_y_max_abs = T4_y_max_abs + (T4_y_max_abs * 0.05)
@@ -1638,13 +1638,13 @@ Partial Public Class GARVEVEL_APP
             Label_Ito_T4_SUMMARY.Visible = True
             Label_Tburn_T4_SUMMARY.Visible = True
 
-            If TextBox_Ymin.Text <> "" Then
-                T4_y_min_abs = CDbl(TextBox_Ymin.Text)
+            If TextBox_Ymin_T4.Text <> "" Then
+                T4_y_min_abs = CDbl(TextBox_Ymin_T4.Text)
             Else
             End If
 
-            If TextBox_Ymax.Text <> "" Then
-                T4_y_max_abs = CDbl(TextBox_Ymax.Text)
+            If TextBox_Ymax_T4.Text <> "" Then
+                T4_y_max_abs = CDbl(TextBox_Ymax_T4.Text)
             Else
                 T4_y_max_abs = fmax_value + 1
                 T4_y_max_abs = T4_y_max_abs + (T4_y_max_abs * 0.05)

@@ -66,13 +66,13 @@ Partial Public Class GARVEVEL_APP
     ''' both may be off. Setting the other box to False re-enters its handler, which does nothing
     ''' for an unchecked box, so there is no loop.
     ''' </summary>
-    Private Sub CheckBox_WAIVER_T4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox_WAIVER_T4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_WAIVER_T4.CheckedChanged
         If CheckBox_WAIVER_T4.Checked = True Then
             CheckBox_INCREMENTAL_T4.Checked = False
         End If
     End Sub
 
-    Private Sub CheckBox_INCREMENTAL_T4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox_INCREMENTAL_T4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_INCREMENTAL_T4.CheckedChanged
         If CheckBox_INCREMENTAL_T4.Checked = True Then
             CheckBox_WAIVER_T4.Checked = False
         End If
@@ -163,7 +163,7 @@ Partial Public Class GARVEVEL_APP
     ''' The four channel boxes act as radio buttons: checking one unchecks the rest, but all may be
     ''' unchecked.
     ''' </summary>
-    Private Sub CheckBox_CHA_T5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox_CHA_T5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_CHA_T5.CheckedChanged
         If CheckBox_CHA_T5.Checked = True Then
             CheckBox_CHB_T5.Checked = False
             CheckBox_CHC_T5.Checked = False
@@ -172,7 +172,7 @@ Partial Public Class GARVEVEL_APP
     End Sub
 
 
-    Private Sub CheckBox_CHB_T5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox_CHB_T5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_CHB_T5.CheckedChanged
         If CheckBox_CHB_T5.Checked = True Then
             CheckBox_CHA_T5.Checked = False
             CheckBox_CHC_T5.Checked = False
@@ -181,7 +181,7 @@ Partial Public Class GARVEVEL_APP
     End Sub
 
 
-    Private Sub CheckBox_CHC_T5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox_CHC_T5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_CHC_T5.CheckedChanged
         If CheckBox_CHC_T5.Checked = True Then
             CheckBox_CHA_T5.Checked = False
             CheckBox_CHB_T5.Checked = False
@@ -190,7 +190,7 @@ Partial Public Class GARVEVEL_APP
     End Sub
 
 
-    Private Sub CheckBox_CHT_T5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox_CHT_T5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_CHT_T5.CheckedChanged
         If CheckBox_CHT_T5.Checked = True Then
             CheckBox_CHA_T5.Checked = False
             CheckBox_CHB_T5.Checked = False
@@ -202,12 +202,12 @@ Partial Public Class GARVEVEL_APP
 
 #Region " OFF LINE BUTTONS AND EVENT HANDLERS "
 
-    Private Sub Button_PLOT_T5_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button_PLOT_T5_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button_PLOT_T5.Click
         PlotOffLine_T5()
     End Sub
 
 
-    Private Sub Button_IMG_T5_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button_IMG_T5_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button_IMG_T5.Click
 
         Dim Bmp_T5 As New Bitmap(Me.Width, Me.Height, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
         Dim graphicsImage As Graphics = Graphics.FromImage(Bmp_T5)
@@ -223,7 +223,7 @@ Partial Public Class GARVEVEL_APP
     End Sub
 
 
-    Private Sub Button_OPEN_T5_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button_OPEN_T5_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button_OPEN_T5.Click
 
         If TextBox_INPUT_T5.Text <> "" Or TextBox_OUTPUT_T5.Text <> "" Then
             ' An exclamation box only offers OK, so this always exits. A loaded file must be
@@ -400,7 +400,7 @@ Partial Public Class GARVEVEL_APP
     End Sub
 
 
-    Private Sub CheckBox_X_Mg_T5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox_X_Mg_T5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_X_Mg_T5.CheckedChanged
         If Me.CheckBox_X_Mg_T5.Checked = True Then
             Me.Chart_T5.ChartAreas("ChartArea_T5").AxisX.MajorGrid.Enabled = True
         Else
@@ -409,7 +409,7 @@ Partial Public Class GARVEVEL_APP
     End Sub
 
 
-    Private Sub CheckBox_Xmg_T5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox_Xmg_T5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Xmg_T5.CheckedChanged
         If Me.CheckBox_Xmg_T5.Checked = True Then
             Me.Chart_T5.ChartAreas("ChartArea_T5").AxisX.MinorGrid.Enabled = True
         Else
@@ -419,7 +419,7 @@ Partial Public Class GARVEVEL_APP
     End Sub
 
 
-    Private Sub CheckBox_Y_Mg_T5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox_Y_Mg_T5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Y_Mg_T5.CheckedChanged
         If Me.CheckBox_Y_Mg_T5.Checked = True Then
             Me.Chart_T5.ChartAreas("ChartArea_T5").AxisY.MajorGrid.Enabled = True
         Else
@@ -429,7 +429,7 @@ Partial Public Class GARVEVEL_APP
     End Sub
 
 
-    Private Sub CheckBox_Ymg_T5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox_Ymg_T5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Ymg_T5.CheckedChanged
         If Me.CheckBox_Ymg_T5.Checked = True Then
             Me.Chart_T5.ChartAreas("ChartArea_T5").AxisY.MinorGrid.Enabled = True
         Else
@@ -443,7 +443,7 @@ Partial Public Class GARVEVEL_APP
     ''' Unparsable text, such as a lone "-" while typing, is ignored and the previous minimum stays.
     ''' An empty box restores the limit kept in T5_y_min_abs.
     ''' </summary>
-    Private Sub TextBox_Ymin_T5_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Ymin_T5_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_Ymin_T5.TextChanged
         If TextBox_Ymin_T5.Text <> "" Then
             Try
                 Chart_T5.ChartAreas("ChartArea_T5").AxisY.Minimum = Double.Parse(TextBox_Ymin_T5.Text)
@@ -458,7 +458,7 @@ Partial Public Class GARVEVEL_APP
     ''' <summary>
     ''' Same rules as the minimum, using T5_y_max_abs.
     ''' </summary>
-    Private Sub TextBox_Ymax_T5_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Ymax_T5_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_Ymax_T5.TextChanged
         If TextBox_Ymax_T5.Text <> "" Then
             Try
                 Chart_T5.ChartAreas("ChartArea_T5").AxisY.Maximum = Double.Parse(TextBox_Ymax_T5.Text)
@@ -469,7 +469,7 @@ Partial Public Class GARVEVEL_APP
         End If
     End Sub
 
-    Private Sub Button_RESET_T5_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button_RESET_T5_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button_RESET_T5.Click
         HideLabels_T5()
 
         Chart_T5.ChartAreas("ChartArea_T5").Visible = False

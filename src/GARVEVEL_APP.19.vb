@@ -63,12 +63,12 @@ Partial Public Class GARVEVEL_APP
     ''' <summary>
     ''' Waiver and incremental exclude each other, but both may be off.
     ''' </summary>
-    Private Sub CheckBox_WAIVER_T5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox_WAIVER_T5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_WAIVER_T5.CheckedChanged
         If CheckBox_WAIVER_T5.Checked = True Then
             CheckBox_INCREMENTAL_T5.Checked = False
         End If
     End Sub
-    Private Sub CheckBox_INCREMENTAL_T5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox_INCREMENTAL_T5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_INCREMENTAL_T5.CheckedChanged
         If CheckBox_INCREMENTAL_T5.Checked = True Then
             CheckBox_WAIVER_T5.Checked = False
         End If
@@ -148,7 +148,7 @@ Partial Public Class GARVEVEL_APP
     ''' The four channel boxes behave as a radio group that allows none. Unchecking the others
     ''' re-enters their handlers, which act only on True, so this does not loop.
     ''' </summary>
-    Private Sub CheckBox_CHA_T6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox_CHA_T6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_CHA_T6.CheckedChanged
         If CheckBox_CHA_T6.Checked = True Then
             CheckBox_CHB_T6.Checked = False
             CheckBox_CHC_T6.Checked = False
@@ -156,7 +156,7 @@ Partial Public Class GARVEVEL_APP
         End If
     End Sub
 
-    Private Sub CheckBox_CHB_T6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox_CHB_T6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_CHB_T6.CheckedChanged
         If CheckBox_CHB_T6.Checked = True Then
             CheckBox_CHA_T6.Checked = False
             CheckBox_CHC_T6.Checked = False
@@ -164,7 +164,7 @@ Partial Public Class GARVEVEL_APP
         End If
     End Sub
 
-    Private Sub CheckBox_CHC_T6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox_CHC_T6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_CHC_T6.CheckedChanged
         If CheckBox_CHC_T6.Checked = True Then
             CheckBox_CHA_T6.Checked = False
             CheckBox_CHB_T6.Checked = False
@@ -172,7 +172,7 @@ Partial Public Class GARVEVEL_APP
         End If
     End Sub
 
-    Private Sub CheckBox_CHT_T6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox_CHT_T6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_CHT_T6.CheckedChanged
         If CheckBox_CHT_T6.Checked = True Then
             CheckBox_CHA_T6.Checked = False
             CheckBox_CHB_T6.Checked = False
@@ -180,11 +180,11 @@ Partial Public Class GARVEVEL_APP
         End If
     End Sub
 #Region "PLOT"
-    Private Sub Button_PLOT_T6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button_PLOT_T6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_PLOT_T6.Click
         PlotOffLine_T6()
     End Sub
 
-    Private Sub Button_IMG_T6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button_IMG_T6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_IMG_T6.Click
         ' Copies the screen area under the form, so any window lying over it appears in the image.
         Dim img As New Bitmap(Me.Width, Me.Height, Imaging.PixelFormat.Format32bppArgb)
         Dim graph As Graphics = Graphics.FromImage(img)
@@ -198,7 +198,7 @@ Partial Public Class GARVEVEL_APP
 #End Region
 
 #Region "OPEN"
-    Private Sub Button_OPEN_T6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button_OPEN_T6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_OPEN_T6.Click
         ' A MsgBox with only an OK button always returns Ok, so loading is refused whenever either
         ' box holds text. Reset clears both.
         If TextBox_INPUT_T6.Text <> "" Or TextBox_OUTPUT_T6.Text <> "" Then
@@ -350,28 +350,28 @@ Partial Public Class GARVEVEL_APP
 #End Region
 
 #Region "PLOT AXIS"
-    Private Sub CheckBox_X_Mg_T6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox_X_Mg_T6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_X_Mg_T6.CheckedChanged
         If CheckBox_X_Mg_T6.Checked = True Then
             Chart_T6.ChartAreas("ChartArea_T6").AxisX.MajorGrid.Enabled = True
         Else
             Chart_T6.ChartAreas("ChartArea_T6").AxisX.MajorGrid.Enabled = False
         End If
     End Sub
-    Private Sub CheckBox_Xmg_T6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox_Xmg_T6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Xmg_T6.CheckedChanged
         If CheckBox_Xmg_T6.Checked = True Then
             Chart_T6.ChartAreas("ChartArea_T6").AxisX.MinorGrid.Enabled = True
         Else
             Chart_T6.ChartAreas("ChartArea_T6").AxisX.MinorGrid.Enabled = False
         End If
     End Sub
-    Private Sub CheckBox_Y_Mg_T6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox_Y_Mg_T6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Y_Mg_T6.CheckedChanged
         If CheckBox_Y_Mg_T6.Checked = True Then
             Chart_T6.ChartAreas("ChartArea_T6").AxisY.MajorGrid.Enabled = True
         Else
             Chart_T6.ChartAreas("ChartArea_T6").AxisY.MajorGrid.Enabled = False
         End If
     End Sub
-    Private Sub CheckBox_Ymg_T6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox_Ymg_T6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Ymg_T6.CheckedChanged
         If CheckBox_Ymg_T6.Checked = True Then
             Chart_T6.ChartAreas("ChartArea_T6").AxisY.MinorGrid.Enabled = True
         Else
@@ -379,7 +379,7 @@ Partial Public Class GARVEVEL_APP
         End If
     End Sub
 
-    Private Sub TextBox_Ymin_T6_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Ymin_T6_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_Ymin_T6.TextChanged
         If TextBox_Ymin_T6.Text <> "" Then
             ' Text that does not parse, such as a lone "-" while typing, is ignored and the axis
             ' keeps its previous limit.
@@ -390,7 +390,7 @@ Partial Public Class GARVEVEL_APP
         End If
     End Sub
 
-    Private Sub TextBox_Ymax_T6_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_Ymax_T6_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_Ymax_T6.TextChanged
         If TextBox_Ymax_T6.Text <> "" Then
             Try : Chart_T6.ChartAreas("ChartArea_T6").AxisY.Maximum = Double.Parse(TextBox_Ymax_T6.Text) : Catch ex As Exception : End Try
         Else
@@ -399,7 +399,7 @@ Partial Public Class GARVEVEL_APP
     End Sub
 #End Region
 
-    Private Sub Button_RESET_T6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button_RESET_T6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_RESET_T6.Click
         HideLabels_T6()
 
         Chart_T6.ChartAreas("ChartArea_T6").Visible = False

@@ -1305,12 +1305,12 @@ Partial Public Class GARVEVEL_APP
 
             ' This block reads TextBox_Ymin and TextBox_Ymax, not the _T6 boxes. With Ymin empty,
             ' T6_y_min_abs keeps whatever an earlier block or call left.
-            If (TextBox_Ymin.Text <> "") Then
-                T6_y_min_abs = TextBox_Ymin.Text
+            If (TextBox_Ymin_T6.Text <> "") Then
+                T6_y_min_abs = TextBox_Ymin_T6.Text
             End If
 
-            If (TextBox_Ymax.Text <> "") Then
-                T6_y_max_abs = TextBox_Ymax.Text
+            If (TextBox_Ymax_T6.Text <> "") Then
+                T6_y_max_abs = TextBox_Ymax_T6.Text
             Else
                 T6_y_max_abs = fmax_value + 1
                 T6_y_max_abs = T6_y_max_abs + (T6_y_max_abs * 0.05)
@@ -1502,12 +1502,12 @@ Partial Public Class GARVEVEL_APP
 
             ' As for channel C, the boxes without the _T6 suffix are read, and an empty Ymin keeps
             ' the earlier minimum.
-            If (TextBox_Ymin.Text <> "") Then
-                T6_y_min_abs = TextBox_Ymin.Text
+            If (TextBox_Ymin_T6.Text <> "") Then
+                T6_y_min_abs = TextBox_Ymin_T6.Text
             End If
 
-            If (TextBox_Ymax.Text <> "") Then
-                T6_y_max_abs = TextBox_Ymax.Text
+            If (TextBox_Ymax_T6.Text <> "") Then
+                T6_y_max_abs = TextBox_Ymax_T6.Text
             Else
                 T6_y_max_abs = fmax_value + 1
                 T6_y_max_abs = T6_y_max_abs + (T6_y_max_abs * 0.05)

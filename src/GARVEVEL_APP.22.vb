@@ -1478,14 +1478,14 @@ Partial Public Class GARVEVEL_APP
             Label_Ito_T7_SUMMARY.Visible = True
             Label_Tburn_T7_SUMMARY.Visible = True
 
-            If TextBox_Ymin.Text <> "" Then
-                T7_y_min_abs = CDbl(TextBox_Ymin.Text)
+            If TextBox_Ymin_T7.Text <> "" Then
+                T7_y_min_abs = CDbl(TextBox_Ymin_T7.Text)
             Else
             End If
 
             ''set limits
-            If TextBox_Ymax.Text <> "" Then
-                T7_y_max_abs = CDbl(TextBox_Ymax.Text)
+            If TextBox_Ymax_T7.Text <> "" Then
+                T7_y_max_abs = CDbl(TextBox_Ymax_T7.Text)
 
             Else
                 T7_y_max_abs = fmax_value + 1
@@ -1687,14 +1687,14 @@ Partial Public Class GARVEVEL_APP
             Label_Ito_T7_SUMMARY.Visible = True
             Label_Tburn_T7_SUMMARY.Visible = True
 
-            If TextBox_Ymin.Text <> "" Then
-                T7_y_min_abs = CDbl(TextBox_Ymin.Text)
+            If TextBox_Ymin_T7.Text <> "" Then
+                T7_y_min_abs = CDbl(TextBox_Ymin_T7.Text)
             Else
             End If
 
             ''set limits
-            If TextBox_Ymax.Text <> "" Then
-                T7_y_max_abs = CDbl(TextBox_Ymax.Text)
+            If TextBox_Ymax_T7.Text <> "" Then
+                T7_y_max_abs = CDbl(TextBox_Ymax_T7.Text)
 
             Else
                 T7_y_max_abs = fmax_value + 1

@@ -413,4 +413,89 @@ Partial Public Class GARVEVEL_APP
     End Sub
 #End Region
 
+#Region "ENG T8"
+    Private Sub CheckBox_WAIVER_T8_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox_WAIVER_T8.CheckedChanged
+        If CheckBox_WAIVER_T8.Checked Then CheckBox_INCREMENTAL_T8.Checked = False
+    End Sub
+    Private Sub CheckBox_INCREMENTAL_T8_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox_INCREMENTAL_T8.CheckedChanged
+        If CheckBox_INCREMENTAL_T8.Checked Then CheckBox_WAIVER_T8.Checked = False
+    End Sub
+    Private Sub Button_ENG_T8_Click(sender As System.Object, e As System.EventArgs) Handles Button_ENG_T8.Click
+
+        ResetEng()
+
+        TextBox_ENG_MGR.Text = TextBox_MGR_T8.Text
+        TextBox_ENG_CODE.Text = motor_class & Math.Round(favg, 0).ToString
+
+        temp_string = ""
+
+        Dim i1 As Integer
+        Dim j1 As Integer
+
+        If CheckBox_CHA_T8.Checked Then
+
+            For j1 = f_start_position + 1 To f_end_position
+
+                x = (Double.Parse(dt_T8.Rows(j1).Item(1)) - f_start_time)
+                y = (Double.Parse(dt_T8.Rows(j1).Item(2)) - f_start_value)
+
+                x = Math.Round(x, 3)
+                y = Math.Round(y, 3)
+
+                temp_string = temp_string & x.ToString & " " & y.ToString & vbCrLf
+
+                Chart_ENG.Series("ENG").Points.AddXY(x, y)
+
+                Chart_ENG.Series("ENG").ToolTip = "#VALX : #VALY"
+
+            Next j1
+
+            If Math.Round(Double.Parse(dt_T8.Rows(f_end_position).Item(2)), 3) <> 0.0 Then
+                x = Math.Round(Double.Parse(dt_T8.Rows(f_end_position).Item(1)) - Double.Parse(dt_T8.Rows(f_start_position).Item(1)), 3) + _
+                    Math.Round(Double.Parse(dt_T8.Rows(f_end_position).Item(1)) - Double.Parse(dt_T8.Rows(f_end_position - 1).Item(1)), 3)
+                y = 0.0
+                temp_string = temp_string & x.ToString & " " & y.ToString & vbCrLf
+            End If
+
+            TextBox_ENG_DATA.Text = temp_string
+
+            TabControl1.SelectedTab = TabPage12
+
+        End If
+
+        If CheckBox_CHB_T8.Checked Then
+
+            For i1 = f_start_position + 1 To f_end_position
+
+                x = (Double.Parse(dt_T8.Rows(i1).Item(1)) - f_start_time)
+                y = (Double.Parse(dt_T8.Rows(i1).Item(3)) - f_start_value)
+
+                x = Math.Round(x, 3)
+                y = Math.Round(y, 3)
+
+                temp_string = temp_string & x.ToString & " " & y.ToString & vbCrLf
+
+                Chart_ENG.Series("ENG").Points.AddXY(x, y)
+
+                Chart_ENG.Series("ENG").ToolTip = "#VALX : #VALY"
+
+            Next i1
+
+            If Math.Round(Double.Parse(dt_T8.Rows(f_end_position).Item(3)), 3) <> 0.0 Then
+
+                x = Math.Round(Double.Parse(dt_T8.Rows(f_end_position).Item(1)) - Double.Parse(dt_T8.Rows(f_start_position).Item(1)), 3) + _
+                    Math.Round(Double.Parse(dt_T8.Rows(f_end_position).Item(1)) - Double.Parse(dt_T8.Rows(f_end_position - 1).Item(1)), 3)
+                y = 0.0
+                temp_string = temp_string & x.ToString & " " & y.ToString & vbCrLf
+
+            End If
+
+            TextBox_ENG_DATA.Text = temp_string
+
+            TabControl1.SelectedTab = TabPage12
+
+        End If
+    End Sub
+#End Region
+
 End Class

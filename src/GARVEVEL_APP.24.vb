@@ -1309,11 +1309,11 @@ Partial Public Class GARVEVEL_APP
             Label_Tburn_T8_SUMMARY.Visible = 1
             ' This uses TextBox_Ymin and TextBox_Ymax, not the _T8 boxes. With Ymin empty,
             ' T8_y_min_abs keeps the value from earlier code.
-            If TextBox_Ymin.Text <> "" Then
-                T8_y_min_abs = TextBox_Ymin.Text
+            If TextBox_Ymin_T8.Text <> "" Then
+                T8_y_min_abs = TextBox_Ymin_T8.Text
             End If
-            If TextBox_Ymax.Text <> "" Then
-                T8_y_max_abs = TextBox_Ymax.Text
+            If TextBox_Ymax_T8.Text <> "" Then
+                T8_y_max_abs = TextBox_Ymax_T8.Text
             Else
                 T8_y_max_abs = fmax_value + 1
                 T8_y_max_abs = T8_y_max_abs + (T8_y_max_abs * 0.05)
@@ -1488,12 +1488,12 @@ Partial Public Class GARVEVEL_APP
             Label_Fmax_T8_SUMMARY.Visible = 1
             Label_Ito_T8_SUMMARY.Visible = 1
             Label_Tburn_T8_SUMMARY.Visible = 1
-            ' Uses TextBox_Ymin and TextBox_Ymax. An empty minimum keeps the earlier T8_y_min_abs.
-            If TextBox_Ymin.Text <> "" Then
-                T8_y_min_abs = TextBox_Ymin.Text
+            ' Uses TextBox_Ymin_T8 and TextBox_Ymax_T8. An empty minimum keeps the earlier T8_y_min_abs.
+            If TextBox_Ymin_T8.Text <> "" Then
+                T8_y_min_abs = TextBox_Ymin_T8.Text
             End If
-            If TextBox_Ymax.Text <> "" Then
-                T8_y_max_abs = TextBox_Ymax.Text
+            If TextBox_Ymax_T8.Text <> "" Then
+                T8_y_max_abs = TextBox_Ymax_T8.Text
             Else
                 T8_y_max_abs = fmax_value + 1
                 T8_y_max_abs = T8_y_max_abs + (T8_y_max_abs * 0.05)

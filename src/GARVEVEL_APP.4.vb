@@ -375,6 +375,61 @@ Partial Public Class GARVEVEL_APP
         Chart_ENG.Series("ENG").Points.Clear()
     End Sub
 
+#Region "SUMMARY"
+    ''' <summary>
+    ''' A checked test box shows that test's curve (the X and Y columns of its summary table) on the
+    ''' SUMMARY chart; an unchecked one clears it.
+    ''' </summary>
+    Private Sub ShowSummary(ByVal box As CheckBox, ByVal table As DataTable, ByVal seriesName As String)
+        Chart_SUMMARY.Series(seriesName).Points.Clear()
+        If box.Checked = True Then
+            For Each row As DataRow In table.Rows
+                Chart_SUMMARY.Series(seriesName).Points.AddXY(row("X"), row("Y"))
+            Next
+        End If
+    End Sub
+
+    Private Sub CheckBox_T1_SUMMARY_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_T1_SUMMARY.CheckedChanged
+        ShowSummary(CheckBox_T1_SUMMARY, dt_T1_SUMMARY, "T1_SUMMARY")
+    End Sub
+
+    Private Sub CheckBox_T2_SUMMARY_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_T2_SUMMARY.CheckedChanged
+        ShowSummary(CheckBox_T2_SUMMARY, dt_T2_SUMMARY, "T2_SUMMARY")
+    End Sub
+
+    Private Sub CheckBox_T3_SUMMARY_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_T3_SUMMARY.CheckedChanged
+        ShowSummary(CheckBox_T3_SUMMARY, dt_T3_SUMMARY, "T3_SUMMARY")
+    End Sub
+
+    Private Sub CheckBox_T4_SUMMARY_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_T4_SUMMARY.CheckedChanged
+        ShowSummary(CheckBox_T4_SUMMARY, dt_T4_SUMMARY, "T4_SUMMARY")
+    End Sub
+
+    Private Sub CheckBox_T5_SUMMARY_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_T5_SUMMARY.CheckedChanged
+        ShowSummary(CheckBox_T5_SUMMARY, dt_T5_SUMMARY, "T5_SUMMARY")
+    End Sub
+
+    Private Sub CheckBox_T6_SUMMARY_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_T6_SUMMARY.CheckedChanged
+        ShowSummary(CheckBox_T6_SUMMARY, dt_T6_SUMMARY, "T6_SUMMARY")
+    End Sub
+
+    Private Sub CheckBox_T7_SUMMARY_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_T7_SUMMARY.CheckedChanged
+        ShowSummary(CheckBox_T7_SUMMARY, dt_T7_SUMMARY, "T7_SUMMARY")
+    End Sub
+
+    Private Sub CheckBox_T8_SUMMARY_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_T8_SUMMARY.CheckedChanged
+        ShowSummary(CheckBox_T8_SUMMARY, dt_T8_SUMMARY, "T8_SUMMARY")
+    End Sub
+
+    Private Sub Button_IMG_SUMMARY_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_IMG_SUMMARY.Click
+        Dim bm As Bitmap = New Bitmap(Width, Height, Imaging.PixelFormat.Format32bppArgb)
+        Dim gr As Graphics = Graphics.FromImage(bm)
+        gr.CopyFromScreen(Location.X, Location.Y, 0, 0, Size, CopyPixelOperation.SourceCopy)
+        bm.Save(Directory.GetCurrentDirectory() + IO.Path.DirectorySeparatorChar + "GLCD_THRUST_STAND_SUMMARY_" + CStr(Date.Now.Year) + "_" + CStr(Date.Now.Month) + "_" + CStr(Date.Now.Day) + "_" + CStr(Date.Now.Hour) + "_" + CStr(Date.Now.Minute) + "_" + CStr(Date.Now.Second) + ".png", System.Drawing.Imaging.ImageFormat.Png)
+        Process.Start("explorer.exe", Directory.GetCurrentDirectory())
+    End Sub
+#End Region
+
     Public Sub PassBuffer()
 
         ' ReDim without Preserve gives a zeroed array the same size as BufferIn.

@@ -110,13 +110,18 @@ Public Module Ui
                 seen.Add(dialog.Text)
                 Dim message = dialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                 If message IsNot Nothing Then seen.Add(message.GetValue(dialog))
-                Dim controls = All(dialog)
-                If path IsNot Nothing Then
-                    Dim caption = controls.First(Function(c) TypeOf c Is Label AndAlso c.Text = "File name:")
-                    Dim box = controls.Where(Function(c) c.GetType() Is GetType(ComboBox)).OrderBy(Function(c) Math.Abs(c.Top - caption.Top)).First()
-                    box.Text = path
-                End If
-                DirectCast(controls.First(Function(c) TypeOf c Is Button AndAlso c.Text.Replace("&", "") = reply), Button).PerformClick()
+                Try
+                    Dim controls = All(dialog)
+                    If path IsNot Nothing Then
+                        Dim caption = controls.First(Function(c) TypeOf c Is Label AndAlso c.Text = "File name:")
+                        Dim box = controls.Where(Function(c) c.GetType() Is GetType(ComboBox)).OrderBy(Function(c) Math.Abs(c.Top - caption.Top)).First()
+                        box.Text = path
+                    End If
+                    DirectCast(controls.First(Function(c) TypeOf c Is Button AndAlso c.Text.Replace("&", "") = reply), Button).PerformClick()
+                Catch ex As Exception
+                    seen.Add("not answered: " & ex.Message)
+                    dialog.Close()
+                End Try
             End Sub
         timer.Start()
         Return seen
