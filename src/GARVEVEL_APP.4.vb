@@ -375,6 +375,34 @@ Partial Public Class GARVEVEL_APP
         Chart_ENG.Series("ENG").Points.Clear()
     End Sub
 
+    Private Sub Button_Reset_ENG_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Reset_ENG.Click
+        ResetEng()
+    End Sub
+
+    ''' <summary>
+    ''' Saves the ENG tab as a RASP .eng engine file: the notes as ";" comment lines, the header
+    ''' "code diameter length delays propellant-mass total-mass maker" (masses typed in grams, written
+    ''' in kilograms), the time-thrust pairs and a closing ";".
+    ''' </summary>
+    Private Sub Button_Create_ENG_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Create_ENG.Click
+        SaveString = ""
+        For Each note As String In TextBox_ENG_NOTES.Lines
+            SaveString = SaveString + ";" + note + vbCrLf
+        Next
+        SaveString = SaveString + TextBox_ENG_CODE.Text + " " + TextBox_ENG_DIAMETER.Text + " " + TextBox_ENG_LENGTH.Text + " " + TextBox_ENG_DELAYS.Text + " " _
+                   + (CDbl(TextBox_ENG_MGR.Text) / 1000).ToString + " " + (CDbl(TextBox_ENG_MMO.Text) / 1000).ToString + " " + TextBox_ENG_MAN.Text + vbCrLf
+        For Each pair As String In TextBox_ENG_DATA.Lines
+            If pair <> "" Then SaveString = SaveString + pair + vbCrLf
+        Next
+        SaveString = SaveString + ";" + vbCrLf
+
+        saveFileDialog1.InitialDirectory = Directory.GetCurrentDirectory()
+        saveFileDialog1.Filter = "ENG Files (*.eng*)|*.eng"
+        If (saveFileDialog1.ShowDialog() = DialogResult.OK) Then
+            My.Computer.FileSystem.WriteAllText(saveFileDialog1.FileName, SaveString, False)
+        End If
+    End Sub
+
 #Region "SUMMARY"
     ''' <summary>
     ''' A checked test box shows that test's curve (the X and Y columns of its summary table) on the
