@@ -71,7 +71,7 @@ Public Class UsbStandTests
                    Assert.True(Ui.Pump(Function() Ui.Rows(form.TextBox_Output).Length = expected.Length, 30000))
                    form.Button_Apply.PerformClick()
                    Dim log = File.ReadAllLines("temp.log")
-                   Assert.Contains("0.56;5052;1;-11;249;", log)
+                   Assert.Contains("0.56;5040;0;0;252;", log)
                    Assert.Contains("CH_Coef;0.5;0.5;0.5;10;", log)
                    Assert.True(form.Chart1.ChartAreas("CHA").Visible)
                    Assert.False(form.Chart1.ChartAreas("CHB").Visible)

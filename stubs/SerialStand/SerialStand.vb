@@ -1,6 +1,6 @@
 ' Stand-in for the thrust stand on a serial line: opens a pseudo-terminal, prints the path of its
 ' far end (type it into the program's port box), and serves the lines of a data file: each 0xFF
-' byte received sends the next line. With --live it streams the lines every 50 ms once Enter is
+' byte received sends the next line. With --live it streams the lines every 100 ms once Enter is
 ' pressed in its terminal (the operator pressing start on the stand).
 '   mono SerialStand.exe <data file> [--live]
 Imports System.IO
@@ -45,7 +45,7 @@ Module SerialStand
                                        Console.ReadLine()
                                        While nextLine < lines.Length
                                            SendNextLine()
-                                           Thread.Sleep(50)
+                                           Thread.Sleep(100)
                                        End While
                                    End Sub) With {.IsBackground = True}
             live.Start()
