@@ -25,7 +25,18 @@ Namespace System.Windows.Forms.DataVisualization.Charting
     End Enum
 
     Public Class Grid
-        Public Property Enabled As Boolean = True
+        Friend Owner As Axis
+        Private _enabled As Boolean = True
+
+        Public Property Enabled As Boolean
+            Get
+                Return _enabled
+            End Get
+            Set(value As Boolean)
+                _enabled = value
+                If Owner IsNot Nothing Then Owner.Repaint()
+            End Set
+        End Property
     End Class
 
     Public Class LabelStyle
@@ -41,17 +52,53 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Public Property IsUserSelectionEnabled As Boolean
     End Class
 
+    ''' <summary>An axis of a chart area; a change to its range, interval or grids repaints the chart.</summary>
     Public Class Axis
-        ''' <summary>NaN lets the range follow the points.</summary>
-        Public Property Minimum As Double = Double.NaN
-        Public Property Maximum As Double = Double.NaN
-        ''' <summary>0 divides the range into five steps.</summary>
-        Public Property Interval As Double
+        Friend Owner As ChartArea
+        Private _minimum As Double = Double.NaN
+        Private _maximum As Double = Double.NaN
+        Private _interval As Double
         Public Property IntervalAutoMode As IntervalAutoMode
-        Public ReadOnly Property MajorGrid As New Grid
-        Public ReadOnly Property MinorGrid As New Grid With {.Enabled = False}
+        Public ReadOnly Property MajorGrid As New Grid With {.Owner = Me}
+        Public ReadOnly Property MinorGrid As New Grid With {.Enabled = False, .Owner = Me}
         Public ReadOnly Property LabelStyle As New LabelStyle
         Public ReadOnly Property ScrollBar As New AxisScrollBar
+
+        ''' <summary>NaN lets the range follow the points.</summary>
+        Public Property Minimum As Double
+            Get
+                Return _minimum
+            End Get
+            Set(value As Double)
+                _minimum = value
+                Repaint()
+            End Set
+        End Property
+
+        Public Property Maximum As Double
+            Get
+                Return _maximum
+            End Get
+            Set(value As Double)
+                _maximum = value
+                Repaint()
+            End Set
+        End Property
+
+        ''' <summary>0 divides the range into five steps.</summary>
+        Public Property Interval As Double
+            Get
+                Return _interval
+            End Get
+            Set(value As Double)
+                _interval = value
+                Repaint()
+            End Set
+        End Property
+
+        Friend Sub Repaint()
+            If Owner IsNot Nothing AndAlso Owner.Owner IsNot Nothing Then Owner.Owner.Invalidate()
+        End Sub
     End Class
 
     ''' <summary>What the chart's collections hold: a named part that repaints its chart.</summary>
@@ -63,8 +110,8 @@ Namespace System.Windows.Forms.DataVisualization.Charting
     Public Class ChartArea
         Inherits ChartNamedElement
         Private _visible As Boolean = True
-        Public ReadOnly Property AxisX As New Axis
-        Public ReadOnly Property AxisY As New Axis
+        Public ReadOnly Property AxisX As New Axis With {.Owner = Me}
+        Public ReadOnly Property AxisY As New Axis With {.Owner = Me}
         Public ReadOnly Property CursorX As New Cursor
 
         Public Sub New()
