@@ -385,22 +385,26 @@ Partial Public Class GARVEVEL_APP
     ''' in kilograms), the time-thrust pairs and a closing ";".
     ''' </summary>
     Private Sub Button_Create_ENG_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Create_ENG.Click
-        SaveString = ""
-        For Each note As String In TextBox_ENG_NOTES.Lines
-            SaveString = SaveString + ";" + note + vbCrLf
-        Next
-        SaveString = SaveString + TextBox_ENG_CODE.Text + " " + TextBox_ENG_DIAMETER.Text + " " + TextBox_ENG_LENGTH.Text + " " + TextBox_ENG_DELAYS.Text + " " _
-                   + (CDbl(TextBox_ENG_MGR.Text) / 1000).ToString + " " + (CDbl(TextBox_ENG_MMO.Text) / 1000).ToString + " " + TextBox_ENG_MAN.Text + vbCrLf
-        For Each pair As String In TextBox_ENG_DATA.Lines
-            If pair <> "" Then SaveString = SaveString + pair + vbCrLf
-        Next
-        SaveString = SaveString + ";" + vbCrLf
+        Try
+            SaveString = ""
+            For Each note As String In TextBox_ENG_NOTES.Lines
+                SaveString = SaveString + ";" + note + vbCrLf
+            Next
+            SaveString = SaveString + TextBox_ENG_CODE.Text + " " + TextBox_ENG_DIAMETER.Text + " " + TextBox_ENG_LENGTH.Text + " " + TextBox_ENG_DELAYS.Text + " " _
+                       + (CDbl(TextBox_ENG_MGR.Text) / 1000).ToString + " " + (CDbl(TextBox_ENG_MMO.Text) / 1000).ToString + " " + TextBox_ENG_MAN.Text + vbCrLf
+            For Each pair As String In TextBox_ENG_DATA.Lines
+                If pair <> "" Then SaveString = SaveString + pair + vbCrLf
+            Next
+            SaveString = SaveString + ";" + vbCrLf
 
-        saveFileDialog1.InitialDirectory = Directory.GetCurrentDirectory()
-        saveFileDialog1.Filter = "ENG Files (*.eng*)|*.eng"
-        If (saveFileDialog1.ShowDialog() = DialogResult.OK) Then
-            My.Computer.FileSystem.WriteAllText(saveFileDialog1.FileName, SaveString, False)
-        End If
+            saveFileDialog1.InitialDirectory = Directory.GetCurrentDirectory()
+            saveFileDialog1.Filter = "ENG Files (*.eng*)|*.eng"
+            If (saveFileDialog1.ShowDialog() = DialogResult.OK) Then
+                My.Computer.FileSystem.WriteAllText(saveFileDialog1.FileName, SaveString, False, System.Text.Encoding.ASCII)
+            End If
+        Catch ex As Exception
+            MsgBox("THE ENG FILE COULD NOT BE CREATED" + vbCrLf + "Error message:" + vbCrLf + vbCrLf + ex.Message, MsgBoxStyle.OkOnly, "ERROR")
+        End Try
     End Sub
 
 #Region "SUMMARY"

@@ -3,7 +3,7 @@ Imports System.IO
 Public Class EngTabTests
 
     <Fact>
-    Public Sub CreateEngWritesTheEngineFileAndResetEmptiesTheTab()
+    Public Sub CreateEngWritesAPlainTextEngineFileRefusesAnEmptyMassAndResetEmptiesTheTab()
         Ui.Run(Sub()
                    Dim form = Ui.OpenForm()
                    form.TabControl1.SelectedTab = form.TabPage3
@@ -23,6 +23,14 @@ Public Class EngTabTests
                    Ui.Answer("Save", file)
                    form.Button_Create_ENG.PerformClick()
                    Assert.Equal({";bench run", ";burn.txt", "C15 29 124 P 0.051 0.12 Test", "0.1 10", "0.2 20", "0.3 30", "0.4 20", "0.5 10", "0.6 0", "0.7 0", ";"}, System.IO.File.ReadAllLines(file))
+                   Assert.Equal(AscW(";"c), System.IO.File.ReadAllBytes(file)(0))
+                   System.IO.File.Delete(file)
+                   form.TextBox_ENG_MGR.Text = ""
+                   Dim said = Ui.Answer("OK")
+                   form.Button_Create_ENG.PerformClick()
+                   Assert.Contains(said, Function(text) text.StartsWith("THE ENG FILE COULD NOT BE CREATED"))
+                   Assert.False(System.IO.File.Exists(file))
+                   Assert.True(form.Visible)
                    form.Button_Reset_ENG.PerformClick()
                    Assert.Equal("", form.TextBox_ENG_CODE.Text & form.TextBox_ENG_DIAMETER.Text & form.TextBox_ENG_MGR.Text & form.TextBox_ENG_NOTES.Text & form.TextBox_ENG_DATA.Text)
                    Assert.Empty(form.Chart_ENG.Series("ENG").Points)
