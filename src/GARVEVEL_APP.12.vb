@@ -1318,7 +1318,7 @@ Partial Public Class GARVEVEL_APP
             Label_Ito_T2_SUMMARY.Visible = True
             Label_Tburn_T2_SUMMARY.Visible = True
 
-            ' This reads TextBox_Ymin and TextBox_Ymax, not the _T2 boxes. When the minimum box is
+            ' This reads TextBox_Ymin_T2 and TextBox_Ymax_T2. When the minimum box is
             ' blank, T2_y_min_abs keeps its value from before.
             If TextBox_Ymin_T2.Text <> "" Then
                 T2_y_min_abs = CDbl(TextBox_Ymin_T2.Text)

@@ -1303,7 +1303,7 @@ Partial Public Class GARVEVEL_APP
             Label_Ito_T6_SUMMARY.Visible = True
             Label_Tburn_T6_SUMMARY.Visible = True
 
-            ' This block reads TextBox_Ymin and TextBox_Ymax, not the _T6 boxes. With Ymin empty,
+            ' This block reads TextBox_Ymin_T6 and TextBox_Ymax_T6. With Ymin empty,
             ' T6_y_min_abs keeps whatever an earlier block or call left.
             If (TextBox_Ymin_T6.Text <> "") Then
                 T6_y_min_abs = TextBox_Ymin_T6.Text
@@ -1500,7 +1500,7 @@ Partial Public Class GARVEVEL_APP
             Label_Ito_T6_SUMMARY.Visible = True
             Label_Tburn_T6_SUMMARY.Visible = True
 
-            ' As for channel C, the boxes without the _T6 suffix are read, and an empty Ymin keeps
+            ' As for channel C, the _T6 boxes are read, and an empty Ymin keeps
             ' the earlier minimum.
             If (TextBox_Ymin_T6.Text <> "") Then
                 T6_y_min_abs = TextBox_Ymin_T6.Text

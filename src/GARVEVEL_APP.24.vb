@@ -1307,7 +1307,7 @@ Partial Public Class GARVEVEL_APP
             Label_Fmax_T8_SUMMARY.Visible = 1
             Label_Ito_T8_SUMMARY.Visible = 1
             Label_Tburn_T8_SUMMARY.Visible = 1
-            ' This uses TextBox_Ymin and TextBox_Ymax, not the _T8 boxes. With Ymin empty,
+            ' This uses TextBox_Ymin_T8 and TextBox_Ymax_T8. With Ymin empty,
             ' T8_y_min_abs keeps the value from earlier code.
             If TextBox_Ymin_T8.Text <> "" Then
                 T8_y_min_abs = TextBox_Ymin_T8.Text

@@ -333,6 +333,7 @@ Partial Class GARVEVEL_APP
         Me.TextBox_WAIVER_T4 = New System.Windows.Forms.TextBox()
         Me.CheckBox_INCREMENTAL_T4 = New System.Windows.Forms.CheckBox()
         Me.TextBox_INCREMENTS_T4 = New System.Windows.Forms.TextBox()
+        Me.Label_STEADY_STATE_T4 = New System.Windows.Forms.Label()
         Me.TextBox_STEADY_STATE_T4 = New System.Windows.Forms.TextBox()
         Me.CheckBox_X_Mg_T4 = New System.Windows.Forms.CheckBox()
         Me.CheckBox_Xmg_T4 = New System.Windows.Forms.CheckBox()
@@ -361,14 +362,17 @@ Partial Class GARVEVEL_APP
         Me.CheckBox_CHB_T5 = New System.Windows.Forms.CheckBox()
         Me.CheckBox_CHC_T5 = New System.Windows.Forms.CheckBox()
         Me.CheckBox_CHT_T5 = New System.Windows.Forms.CheckBox()
+        Me.Label_NAME_T5 = New System.Windows.Forms.Label()
         Me.TextBox_TEST_NAME_T5 = New System.Windows.Forms.TextBox()
         Me.TextBox_TEST_N_T5 = New System.Windows.Forms.TextBox()
         Me.TextBox_MGR_T5 = New System.Windows.Forms.TextBox()
         Me.TextBox_TRIG_PORT_T5 = New System.Windows.Forms.TextBox()
+        Me.Label_COEF_T5 = New System.Windows.Forms.Label()
         Me.TextBox_COEF_A_T5 = New System.Windows.Forms.TextBox()
         Me.TextBox_COEF_B_T5 = New System.Windows.Forms.TextBox()
         Me.TextBox_COEF_C_T5 = New System.Windows.Forms.TextBox()
         Me.TextBox_COEF_T_T5 = New System.Windows.Forms.TextBox()
+        Me.Label_X_Y_T5 = New System.Windows.Forms.Label()
         Me.TextBox_Xmin_T5 = New System.Windows.Forms.TextBox()
         Me.TextBox_Xmax_T5 = New System.Windows.Forms.TextBox()
         Me.TextBox_Ymin_T5 = New System.Windows.Forms.TextBox()
@@ -377,11 +381,13 @@ Partial Class GARVEVEL_APP
         Me.TextBox_WAIVER_T5 = New System.Windows.Forms.TextBox()
         Me.CheckBox_INCREMENTAL_T5 = New System.Windows.Forms.CheckBox()
         Me.TextBox_INCREMENTS_T5 = New System.Windows.Forms.TextBox()
+        Me.Label_STEADY_STATE_T5 = New System.Windows.Forms.Label()
         Me.TextBox_STEADY_STATE_T5 = New System.Windows.Forms.TextBox()
         Me.CheckBox_X_Mg_T5 = New System.Windows.Forms.CheckBox()
         Me.CheckBox_Xmg_T5 = New System.Windows.Forms.CheckBox()
         Me.CheckBox_Y_Mg_T5 = New System.Windows.Forms.CheckBox()
         Me.CheckBox_Ymg_T5 = New System.Windows.Forms.CheckBox()
+        Me.Label_NOTES_T5 = New System.Windows.Forms.Label()
         Me.TextBox_NOTES_T5 = New System.Windows.Forms.TextBox()
         Me.Label_Fmax_T5 = New System.Windows.Forms.Label()
         Me.Label_TFmax_T5 = New System.Windows.Forms.Label()
@@ -404,14 +410,17 @@ Partial Class GARVEVEL_APP
         Me.CheckBox_CHB_T6 = New System.Windows.Forms.CheckBox()
         Me.CheckBox_CHC_T6 = New System.Windows.Forms.CheckBox()
         Me.CheckBox_CHT_T6 = New System.Windows.Forms.CheckBox()
+        Me.Label_NAME_T6 = New System.Windows.Forms.Label()
         Me.TextBox_TEST_NAME_T6 = New System.Windows.Forms.TextBox()
         Me.TextBox_TEST_N_T6 = New System.Windows.Forms.TextBox()
         Me.TextBox_MGR_T6 = New System.Windows.Forms.TextBox()
         Me.TextBox_TRIG_PORT_T6 = New System.Windows.Forms.TextBox()
+        Me.Label_COEF_T6 = New System.Windows.Forms.Label()
         Me.TextBox_COEF_A_T6 = New System.Windows.Forms.TextBox()
         Me.TextBox_COEF_B_T6 = New System.Windows.Forms.TextBox()
         Me.TextBox_COEF_C_T6 = New System.Windows.Forms.TextBox()
         Me.TextBox_COEF_T_T6 = New System.Windows.Forms.TextBox()
+        Me.Label_X_Y_T6 = New System.Windows.Forms.Label()
         Me.TextBox_Xmin_T6 = New System.Windows.Forms.TextBox()
         Me.TextBox_Xmax_T6 = New System.Windows.Forms.TextBox()
         Me.TextBox_Ymin_T6 = New System.Windows.Forms.TextBox()
@@ -426,6 +435,7 @@ Partial Class GARVEVEL_APP
         Me.CheckBox_Xmg_T6 = New System.Windows.Forms.CheckBox()
         Me.CheckBox_Y_Mg_T6 = New System.Windows.Forms.CheckBox()
         Me.CheckBox_Ymg_T6 = New System.Windows.Forms.CheckBox()
+        Me.Label_NOTES_T6 = New System.Windows.Forms.Label()
         Me.TextBox_NOTES_T6 = New System.Windows.Forms.TextBox()
         Me.Label_Fmax_T6 = New System.Windows.Forms.Label()
         Me.Label_TFmax_T6 = New System.Windows.Forms.Label()
@@ -912,6 +922,7 @@ Partial Class GARVEVEL_APP
         Me.TabPage6.Controls.Add(Me.TextBox_WAIVER_T4)
         Me.TabPage6.Controls.Add(Me.CheckBox_INCREMENTAL_T4)
         Me.TabPage6.Controls.Add(Me.TextBox_INCREMENTS_T4)
+        Me.TabPage6.Controls.Add(Me.Label_STEADY_STATE_T4)
         Me.TabPage6.Controls.Add(Me.TextBox_STEADY_STATE_T4)
         Me.TabPage6.Controls.Add(Me.CheckBox_X_Mg_T4)
         Me.TabPage6.Controls.Add(Me.CheckBox_Xmg_T4)
@@ -946,14 +957,17 @@ Partial Class GARVEVEL_APP
         Me.TabPage7.Controls.Add(Me.CheckBox_CHB_T5)
         Me.TabPage7.Controls.Add(Me.CheckBox_CHC_T5)
         Me.TabPage7.Controls.Add(Me.CheckBox_CHT_T5)
+        Me.TabPage7.Controls.Add(Me.Label_NAME_T5)
         Me.TabPage7.Controls.Add(Me.TextBox_TEST_NAME_T5)
         Me.TabPage7.Controls.Add(Me.TextBox_TEST_N_T5)
         Me.TabPage7.Controls.Add(Me.TextBox_MGR_T5)
         Me.TabPage7.Controls.Add(Me.TextBox_TRIG_PORT_T5)
+        Me.TabPage7.Controls.Add(Me.Label_COEF_T5)
         Me.TabPage7.Controls.Add(Me.TextBox_COEF_A_T5)
         Me.TabPage7.Controls.Add(Me.TextBox_COEF_B_T5)
         Me.TabPage7.Controls.Add(Me.TextBox_COEF_C_T5)
         Me.TabPage7.Controls.Add(Me.TextBox_COEF_T_T5)
+        Me.TabPage7.Controls.Add(Me.Label_X_Y_T5)
         Me.TabPage7.Controls.Add(Me.TextBox_Xmin_T5)
         Me.TabPage7.Controls.Add(Me.TextBox_Xmax_T5)
         Me.TabPage7.Controls.Add(Me.TextBox_Ymin_T5)
@@ -962,11 +976,13 @@ Partial Class GARVEVEL_APP
         Me.TabPage7.Controls.Add(Me.TextBox_WAIVER_T5)
         Me.TabPage7.Controls.Add(Me.CheckBox_INCREMENTAL_T5)
         Me.TabPage7.Controls.Add(Me.TextBox_INCREMENTS_T5)
+        Me.TabPage7.Controls.Add(Me.Label_STEADY_STATE_T5)
         Me.TabPage7.Controls.Add(Me.TextBox_STEADY_STATE_T5)
         Me.TabPage7.Controls.Add(Me.CheckBox_X_Mg_T5)
         Me.TabPage7.Controls.Add(Me.CheckBox_Xmg_T5)
         Me.TabPage7.Controls.Add(Me.CheckBox_Y_Mg_T5)
         Me.TabPage7.Controls.Add(Me.CheckBox_Ymg_T5)
+        Me.TabPage7.Controls.Add(Me.Label_NOTES_T5)
         Me.TabPage7.Controls.Add(Me.TextBox_NOTES_T5)
         Me.TabPage7.Controls.Add(Me.Label_Fmax_T5)
         Me.TabPage7.Controls.Add(Me.Label_TFmax_T5)
@@ -995,14 +1011,17 @@ Partial Class GARVEVEL_APP
         Me.TabPage8.Controls.Add(Me.CheckBox_CHB_T6)
         Me.TabPage8.Controls.Add(Me.CheckBox_CHC_T6)
         Me.TabPage8.Controls.Add(Me.CheckBox_CHT_T6)
+        Me.TabPage8.Controls.Add(Me.Label_NAME_T6)
         Me.TabPage8.Controls.Add(Me.TextBox_TEST_NAME_T6)
         Me.TabPage8.Controls.Add(Me.TextBox_TEST_N_T6)
         Me.TabPage8.Controls.Add(Me.TextBox_MGR_T6)
         Me.TabPage8.Controls.Add(Me.TextBox_TRIG_PORT_T6)
+        Me.TabPage8.Controls.Add(Me.Label_COEF_T6)
         Me.TabPage8.Controls.Add(Me.TextBox_COEF_A_T6)
         Me.TabPage8.Controls.Add(Me.TextBox_COEF_B_T6)
         Me.TabPage8.Controls.Add(Me.TextBox_COEF_C_T6)
         Me.TabPage8.Controls.Add(Me.TextBox_COEF_T_T6)
+        Me.TabPage8.Controls.Add(Me.Label_X_Y_T6)
         Me.TabPage8.Controls.Add(Me.TextBox_Xmin_T6)
         Me.TabPage8.Controls.Add(Me.TextBox_Xmax_T6)
         Me.TabPage8.Controls.Add(Me.TextBox_Ymin_T6)
@@ -1017,6 +1036,7 @@ Partial Class GARVEVEL_APP
         Me.TabPage8.Controls.Add(Me.CheckBox_Xmg_T6)
         Me.TabPage8.Controls.Add(Me.CheckBox_Y_Mg_T6)
         Me.TabPage8.Controls.Add(Me.CheckBox_Ymg_T6)
+        Me.TabPage8.Controls.Add(Me.Label_NOTES_T6)
         Me.TabPage8.Controls.Add(Me.TextBox_NOTES_T6)
         Me.TabPage8.Controls.Add(Me.Label_Fmax_T6)
         Me.TabPage8.Controls.Add(Me.Label_TFmax_T6)
@@ -3070,6 +3090,14 @@ Partial Class GARVEVEL_APP
         Me.TextBox_INCREMENTS_T4.Size = New System.Drawing.Size(44, 20)
         Me.TextBox_INCREMENTS_T4.Text = "3"
         '
+        'Label_STEADY_STATE_T4
+        '
+        Me.Label_STEADY_STATE_T4.Location = New System.Drawing.Point(6, 235)
+        Me.Label_STEADY_STATE_T4.Name = "Label_STEADY_STATE_T4"
+        Me.Label_STEADY_STATE_T4.AutoSize = False
+        Me.Label_STEADY_STATE_T4.Size = New System.Drawing.Size(100, 16)
+        Me.Label_STEADY_STATE_T4.Text = "STEADY STATE"
+        '
         'TextBox_STEADY_STATE_T4
         '
         Me.TextBox_STEADY_STATE_T4.Location = New System.Drawing.Point(110, 232)
@@ -3310,6 +3338,14 @@ Partial Class GARVEVEL_APP
         Me.CheckBox_CHT_T5.Size = New System.Drawing.Size(52, 20)
         Me.CheckBox_CHT_T5.Text = "CHT"
         '
+        'Label_NAME_T5
+        '
+        Me.Label_NAME_T5.Location = New System.Drawing.Point(6, 66)
+        Me.Label_NAME_T5.Name = "Label_NAME_T5"
+        Me.Label_NAME_T5.AutoSize = False
+        Me.Label_NAME_T5.Size = New System.Drawing.Size(292, 16)
+        Me.Label_NAME_T5.Text = "NAME            TEST N.         Mgr [g]         TRIG. PORT"
+        '
         'TextBox_TEST_NAME_T5
         '
         Me.TextBox_TEST_NAME_T5.Location = New System.Drawing.Point(6, 84)
@@ -3334,6 +3370,14 @@ Partial Class GARVEVEL_APP
         Me.TextBox_TRIG_PORT_T5.Name = "TextBox_TRIG_PORT_T5"
         Me.TextBox_TRIG_PORT_T5.Size = New System.Drawing.Size(70, 20)
         '
+        'Label_COEF_T5
+        '
+        Me.Label_COEF_T5.Location = New System.Drawing.Point(6, 112)
+        Me.Label_COEF_T5.Name = "Label_COEF_T5"
+        Me.Label_COEF_T5.AutoSize = False
+        Me.Label_COEF_T5.Size = New System.Drawing.Size(292, 16)
+        Me.Label_COEF_T5.Text = "COEF A          COEF B          COEF C          COEF T"
+        '
         'TextBox_COEF_A_T5
         '
         Me.TextBox_COEF_A_T5.Location = New System.Drawing.Point(6, 130)
@@ -3357,6 +3401,14 @@ Partial Class GARVEVEL_APP
         Me.TextBox_COEF_T_T5.Location = New System.Drawing.Point(228, 130)
         Me.TextBox_COEF_T_T5.Name = "TextBox_COEF_T_T5"
         Me.TextBox_COEF_T_T5.Size = New System.Drawing.Size(70, 20)
+        '
+        'Label_X_Y_T5
+        '
+        Me.Label_X_Y_T5.Location = New System.Drawing.Point(6, 158)
+        Me.Label_X_Y_T5.Name = "Label_X_Y_T5"
+        Me.Label_X_Y_T5.AutoSize = False
+        Me.Label_X_Y_T5.Size = New System.Drawing.Size(292, 16)
+        Me.Label_X_Y_T5.Text = "Xmin             Xmax             Ymin             Ymax"
         '
         'TextBox_Xmin_T5
         '
@@ -3412,6 +3464,14 @@ Partial Class GARVEVEL_APP
         Me.TextBox_INCREMENTS_T5.Size = New System.Drawing.Size(44, 20)
         Me.TextBox_INCREMENTS_T5.Text = "3"
         '
+        'Label_STEADY_STATE_T5
+        '
+        Me.Label_STEADY_STATE_T5.Location = New System.Drawing.Point(6, 235)
+        Me.Label_STEADY_STATE_T5.Name = "Label_STEADY_STATE_T5"
+        Me.Label_STEADY_STATE_T5.AutoSize = False
+        Me.Label_STEADY_STATE_T5.Size = New System.Drawing.Size(100, 16)
+        Me.Label_STEADY_STATE_T5.Text = "STEADY STATE"
+        '
         'TextBox_STEADY_STATE_T5
         '
         Me.TextBox_STEADY_STATE_T5.Location = New System.Drawing.Point(110, 232)
@@ -3446,6 +3506,14 @@ Partial Class GARVEVEL_APP
         Me.CheckBox_Ymg_T5.Name = "CheckBox_Ymg_T5"
         Me.CheckBox_Ymg_T5.Size = New System.Drawing.Size(70, 20)
         Me.CheckBox_Ymg_T5.Text = "Y MIN"
+        '
+        'Label_NOTES_T5
+        '
+        Me.Label_NOTES_T5.Location = New System.Drawing.Point(6, 288)
+        Me.Label_NOTES_T5.Name = "Label_NOTES_T5"
+        Me.Label_NOTES_T5.AutoSize = False
+        Me.Label_NOTES_T5.Size = New System.Drawing.Size(100, 16)
+        Me.Label_NOTES_T5.Text = "NOTES"
         '
         'TextBox_NOTES_T5
         '
@@ -3644,6 +3712,14 @@ Partial Class GARVEVEL_APP
         Me.CheckBox_CHT_T6.Size = New System.Drawing.Size(52, 20)
         Me.CheckBox_CHT_T6.Text = "CHT"
         '
+        'Label_NAME_T6
+        '
+        Me.Label_NAME_T6.Location = New System.Drawing.Point(6, 66)
+        Me.Label_NAME_T6.Name = "Label_NAME_T6"
+        Me.Label_NAME_T6.AutoSize = False
+        Me.Label_NAME_T6.Size = New System.Drawing.Size(292, 16)
+        Me.Label_NAME_T6.Text = "NAME            TEST N.         Mgr [g]         TRIG. PORT"
+        '
         'TextBox_TEST_NAME_T6
         '
         Me.TextBox_TEST_NAME_T6.Location = New System.Drawing.Point(6, 84)
@@ -3668,6 +3744,14 @@ Partial Class GARVEVEL_APP
         Me.TextBox_TRIG_PORT_T6.Name = "TextBox_TRIG_PORT_T6"
         Me.TextBox_TRIG_PORT_T6.Size = New System.Drawing.Size(70, 20)
         '
+        'Label_COEF_T6
+        '
+        Me.Label_COEF_T6.Location = New System.Drawing.Point(6, 112)
+        Me.Label_COEF_T6.Name = "Label_COEF_T6"
+        Me.Label_COEF_T6.AutoSize = False
+        Me.Label_COEF_T6.Size = New System.Drawing.Size(292, 16)
+        Me.Label_COEF_T6.Text = "COEF A          COEF B          COEF C          COEF T"
+        '
         'TextBox_COEF_A_T6
         '
         Me.TextBox_COEF_A_T6.Location = New System.Drawing.Point(6, 130)
@@ -3691,6 +3775,14 @@ Partial Class GARVEVEL_APP
         Me.TextBox_COEF_T_T6.Location = New System.Drawing.Point(228, 130)
         Me.TextBox_COEF_T_T6.Name = "TextBox_COEF_T_T6"
         Me.TextBox_COEF_T_T6.Size = New System.Drawing.Size(70, 20)
+        '
+        'Label_X_Y_T6
+        '
+        Me.Label_X_Y_T6.Location = New System.Drawing.Point(6, 158)
+        Me.Label_X_Y_T6.Name = "Label_X_Y_T6"
+        Me.Label_X_Y_T6.AutoSize = False
+        Me.Label_X_Y_T6.Size = New System.Drawing.Size(292, 16)
+        Me.Label_X_Y_T6.Text = "Xmin             Xmax             Ymin             Ymax"
         '
         'TextBox_Xmin_T6
         '
@@ -3788,6 +3880,14 @@ Partial Class GARVEVEL_APP
         Me.CheckBox_Ymg_T6.Name = "CheckBox_Ymg_T6"
         Me.CheckBox_Ymg_T6.Size = New System.Drawing.Size(70, 20)
         Me.CheckBox_Ymg_T6.Text = "Y MIN"
+        '
+        'Label_NOTES_T6
+        '
+        Me.Label_NOTES_T6.Location = New System.Drawing.Point(6, 288)
+        Me.Label_NOTES_T6.Name = "Label_NOTES_T6"
+        Me.Label_NOTES_T6.AutoSize = False
+        Me.Label_NOTES_T6.Size = New System.Drawing.Size(100, 16)
+        Me.Label_NOTES_T6.Text = "NOTES"
         '
         'TextBox_NOTES_T6
         '
@@ -5400,5 +5500,17 @@ Partial Class GARVEVEL_APP
         Me.ResumeLayout(False)
 
     End Sub
+
+    ' Captions of the TEST 4, 5 and 6 tabs, placed as on TEST 7.
+    Friend WithEvents Label_STEADY_STATE_T4 As System.Windows.Forms.Label
+    Friend WithEvents Label_NAME_T5 As System.Windows.Forms.Label
+    Friend WithEvents Label_COEF_T5 As System.Windows.Forms.Label
+    Friend WithEvents Label_X_Y_T5 As System.Windows.Forms.Label
+    Friend WithEvents Label_STEADY_STATE_T5 As System.Windows.Forms.Label
+    Friend WithEvents Label_NOTES_T5 As System.Windows.Forms.Label
+    Friend WithEvents Label_NAME_T6 As System.Windows.Forms.Label
+    Friend WithEvents Label_COEF_T6 As System.Windows.Forms.Label
+    Friend WithEvents Label_X_Y_T6 As System.Windows.Forms.Label
+    Friend WithEvents Label_NOTES_T6 As System.Windows.Forms.Label
 
 End Class
