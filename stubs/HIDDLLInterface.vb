@@ -1,9 +1,11 @@
 ' Stand-in for the USB HID driver module and for the thrust stand plugged in behind it. The stand
-' serves the lines of the data file named by GARVEVEL_STAND_FILE; without it nothing is plugged in.
+' serves the lines of the data file named by GARVEVEL_STAND_FILE and is plugged in while that file
+' exists: a timer looks every half second, so removing the file unplugs the stand and putting it
+' back plugs it in again, served from its first line.
 ' Download mode: every 0xFF written posts the next line. Live mode (GARVEVEL_STAND_LIVE=1): once
 ' GARVEVEL_STAND_DELAY_MS has passed after connecting (the operator pressing start on the stand),
 ' the lines are streamed on a timer. Every notification reaches the form's public OnPlugged,
-' OnChanged and OnRead through its message queue (BeginInvoke), never from inside a write.
+' OnUnplugged, OnChanged and OnRead through its message queue (BeginInvoke), never from inside a write.
 Imports System.Collections.Concurrent
 Imports System.IO
 Imports System.Runtime.CompilerServices
@@ -16,12 +18,18 @@ Public Module HIDDLLInterface
     Private Const StandHandle As Integer = 1
     Private Const ReportLength As Integer = 65
     Private Const LinePeriodMs As Integer = 20
+    Private Const WatchPeriodMs As Integer = 500
 
     Private host As Object
     Private lines As String()
     Private nextLine As Integer
     Private readNotify As Boolean
     Private liveTimer As Threading.Timer
+    Private watchTimer As Threading.Timer
+    Private standFile As String
+    ''' <summary>Set from the removal until the form has heard of it: the stand serves nothing more,
+    ''' but the driver still answers for its handle.</summary>
+    Private leaving As Boolean
     Private ReadOnly reports As New ConcurrentQueue(Of Byte())
 
     Private ReadOnly Property Plugged As Boolean
@@ -33,9 +41,35 @@ Public Module HIDDLLInterface
     Public Function ConnectToHID(ByVal form As Object) As Boolean
         DisconnectFromHID()
         host = form
-        Dim file = Environment.GetEnvironmentVariable("GARVEVEL_STAND_FILE")
-        If String.IsNullOrEmpty(file) OrElse Not IO.File.Exists(file) Then Return True
-        lines = IO.File.ReadAllLines(file).Where(Function(l) l.Trim() <> "").ToArray()
+        standFile = Environment.GetEnvironmentVariable("GARVEVEL_STAND_FILE")
+        Watch()
+        watchTimer = New Threading.Timer(Sub(state) Watch(), Nothing, WatchPeriodMs, WatchPeriodMs)
+        Return True
+    End Function
+
+    ''' <summary>Plugs the stand in when its file has appeared, unplugs it when the file has gone.</summary>
+    Private Sub Watch()
+        Dim present = Not String.IsNullOrEmpty(standFile) AndAlso IO.File.Exists(standFile)
+        If present AndAlso Not Plugged Then
+            PlugIn()
+        ElseIf Not present AndAlso Plugged AndAlso Not leaving Then
+            leaving = True
+            If liveTimer IsNot Nothing Then liveTimer.Dispose()
+            liveTimer = Nothing
+            Post(Sub()
+                     host.OnUnplugged(StandHandle)
+                     Forget()
+                     host.OnChanged()
+                 End Sub)
+        End If
+    End Sub
+
+    Private Sub PlugIn()
+        Try
+            lines = IO.File.ReadAllLines(standFile).Where(Function(l) l.Trim() <> "").ToArray()
+        Catch ex As IOException
+            Return
+        End Try
         Post(Sub() host.OnPlugged(StandHandle))
         Post(Sub() host.OnChanged())
         If Environment.GetEnvironmentVariable("GARVEVEL_STAND_LIVE") = "1" Then
@@ -43,21 +77,28 @@ Public Module HIDDLLInterface
             Integer.TryParse(Environment.GetEnvironmentVariable("GARVEVEL_STAND_DELAY_MS"), delay)
             liveTimer = New Threading.Timer(Sub(state) SendNextLine(), Nothing, delay, LinePeriodMs)
         End If
+    End Sub
+
+    Public Function DisconnectFromHID() As Boolean
+        If watchTimer IsNot Nothing Then watchTimer.Dispose()
+        watchTimer = Nothing
+        If liveTimer IsNot Nothing Then liveTimer.Dispose()
+        liveTimer = Nothing
+        Forget()
+        host = Nothing
         Return True
     End Function
 
-    Public Function DisconnectFromHID() As Boolean
-        If liveTimer IsNot Nothing Then liveTimer.Dispose()
-        liveTimer = Nothing
+    ''' <summary>The driver forgets the stand: no lines, no pending reports.</summary>
+    Private Sub Forget()
         lines = Nothing
         nextLine = 0
         readNotify = False
-        host = Nothing
+        leaving = False
         Dim dropped As Byte() = Nothing
         While reports.TryDequeue(dropped)
         End While
-        Return True
-    End Function
+    End Sub
 
     Public Function hidGetHandle(ByVal vendorID As Integer, ByVal productID As Integer) As Integer
         Return If(Plugged AndAlso vendorID = StandVendorID AndAlso productID = StandProductID, StandHandle, 0)
@@ -94,7 +135,7 @@ Public Module HIDDLLInterface
 
     Private Sub SendNextLine()
         Dim all = lines
-        If all Is Nothing OrElse nextLine >= all.Length Then
+        If all Is Nothing OrElse leaving OrElse nextLine >= all.Length Then
             If liveTimer IsNot Nothing Then liveTimer.Change(Threading.Timeout.Infinite, Threading.Timeout.Infinite)
             Return
         End If

@@ -83,4 +83,32 @@ Public Class UsbStandTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub UnpluggingMidCaptureEndsItKeepsTheLoggedRowsAndPluggingInReconnects()
+        Ui.Run(Sub()
+                   Dim standFile = Path.GetFullPath("stand.txt")
+                   File.Copy(Ui.Sample(), standFile)
+                   Ui.Stand(standFile, live:=True, delayMs:=800)
+                   Dim form = Ui.OpenForm()
+                   Ui.Pump(Function() form.Button_GLCD_THRUST_STAND.BackColor = Color.Green, 2000)
+                   form.RadioButton_Real_Time.Checked = True
+                   form.CheckBox_CHA.Checked = True
+                   form.Button_Apply.PerformClick()
+                   Assert.True(Ui.Pump(Function() Ui.Rows(form.TextBox_Output).Length >= 20, 10000))
+                   File.Move(standFile, standFile & ".away")
+                   Assert.True(Ui.Pump(Function() form.Button_GLCD_THRUST_STAND.BackColor = Color.Brown, 2000))
+                   Assert.Equal("", form.Label_Status.Text)
+                   Assert.Equal("APPLY", form.Button_Apply.Text)
+                   Dim received = Ui.Rows(form.TextBox_Output).Length
+                   Ui.Pump(300)
+                   Assert.Equal(received, Ui.Rows(form.TextBox_Output).Length)
+                   Dim isSample = Function(l As String) l <> "" AndAlso Char.IsDigit(l(0))
+                   Dim expected = File.ReadAllLines(Ui.Sample()).Where(isSample).Take(received)
+                   Assert.True(received < File.ReadAllLines(Ui.Sample()).Count(isSample))
+                   Assert.Equal(expected, File.ReadAllLines("temp.log").Where(isSample))
+                   File.Move(standFile & ".away", standFile)
+                   Assert.True(Ui.Pump(Function() form.Button_GLCD_THRUST_STAND.BackColor = Color.Green, 2000))
+               End Sub)
+    End Sub
+
 End Class
