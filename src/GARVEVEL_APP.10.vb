@@ -340,7 +340,7 @@ Partial Public Class GARVEVEL_APP
             For i As Integer = f_start_position To f_end_position
                 favg = favg + (Double.Parse(dt_T1.Rows(i).Item(2)) - f_start_value)
             Next
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
 
             ito = 0
             For i As Integer = f_start_position To f_end_position - 1
@@ -951,7 +951,7 @@ Partial Public Class GARVEVEL_APP
                 favg = favg + (Double.Parse(dt_T1.Rows(i).Item(3)) - f_start_value)
             Next
             ' The divisor is nonzero because of the check above.
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
 
             ito = 0
             For i As Integer = f_start_position To f_end_position - 1
@@ -1280,7 +1280,7 @@ Partial Public Class GARVEVEL_APP
                 favg = favg + (Double.Parse(dt_T1.Rows(i).Item(4)))
             Next
             ' The divisor is nonzero because of the check above.
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
 
             fmax_value = Math.Round(fmax_value, 2)
             fmax_time = Math.Round(fmax_time, 2)
@@ -1481,7 +1481,7 @@ Partial Public Class GARVEVEL_APP
                 favg = favg + (Double.Parse(dt_T1.Rows(i).Item(5)))
             Next
             ' The divisor is nonzero because of the check above.
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
 
             fmax_value = Math.Round(fmax_value, 2)
             fmax_time = Math.Round(fmax_time, 2)

@@ -148,6 +148,8 @@ Partial Public Class GARVEVEL_APP
         ' Date and time parts are not zero-padded. Two captures in the same second share a
         ' name, so the later one overwrites the earlier.
         Screenshot.Save(Directory.GetCurrentDirectory + IO.Path.DirectorySeparatorChar + "GLCD_THRUST_STAND_T2_" + System.DateTime.Now.Year.ToString + "_" + System.DateTime.Now.Month.ToString + "_" + System.DateTime.Now.Day.ToString + "_" + System.DateTime.Now.Hour.ToString + "_" + System.DateTime.Now.Minute.ToString + "_" + System.DateTime.Now.Second.ToString + ".png", System.Drawing.Imaging.ImageFormat.Png)
+        g.Dispose()
+        Screenshot.Dispose()
         Process.Start("explorer.exe", Directory.GetCurrentDirectory)
     End Sub
 
@@ -169,28 +171,30 @@ Partial Public Class GARVEVEL_APP
         Try
             If (OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK) Then
                 Dim lReader As System.IO.StreamReader = New System.IO.StreamReader(OpenFileDialog1.FileName)
-                ' Seeded with a comment marker so the first pass only reads the first line and
-                ' does not treat the seed as data.
-                line = "''''"
-                ' The loop stops at the first empty line as well as at end of file. ReadLine
-                ' returns Nothing at end of file, and VB compares Nothing as equal to "". Any
-                ' data after a blank line is never read.
-                While (line <> "")
-                    Application.DoEvents()
-                    ' Lines starting with an apostrophe are comments. They are skipped here
-                    ' and never reach the input text.
-                    If (Microsoft.VisualBasic.Left(line, 1) <> "'") Then
-                        ' ASCII encoding turns any non-ASCII character into "?", so the input
-                        ' text shows those characters replaced.
-                        TempBuffer = System.Text.Encoding.ASCII.GetBytes(line)
-                        PortDataReceived_T2()
-                        ' PortDataReceived_T2 also writes the shared line field, so reading
-                        ' the next line must come after that call.
-                        line = lReader.ReadLine()
-                    Else : line = lReader.ReadLine()
-                    End If
-                End While
-                lReader.Close()
+                Using lReader
+                    ' Seeded with a comment marker so the first pass only reads the first line and
+                    ' does not treat the seed as data.
+                    line = "''''"
+                    ' The loop stops at the first empty line as well as at end of file. ReadLine
+                    ' returns Nothing at end of file, and VB compares Nothing as equal to "". Any
+                    ' data after a blank line is never read.
+                    While (line <> "")
+                        Application.DoEvents()
+                        ' Lines starting with an apostrophe are comments. They are skipped here
+                        ' and never reach the input text.
+                        If (Microsoft.VisualBasic.Left(line, 1) <> "'") Then
+                            ' ASCII encoding turns any non-ASCII character into "?", so the input
+                            ' text shows those characters replaced.
+                            TempBuffer = System.Text.Encoding.ASCII.GetBytes(line)
+                            PortDataReceived_T2()
+                            ' PortDataReceived_T2 also writes the shared line field, so reading
+                            ' the next line must come after that call.
+                            line = lReader.ReadLine()
+                        Else : line = lReader.ReadLine()
+                        End If
+                    End While
+                    lReader.Close()
+                End Using
             End If
         Catch ex As Exception
             MsgBox("THE FILE COULD NOT BE OPENED" & vbCrLf _

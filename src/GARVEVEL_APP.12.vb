@@ -334,10 +334,9 @@ Partial Public Class GARVEVEL_APP
             For k As Integer = f_start_position To f_end_position Step 1
                 favg += Double.Parse(dt_T2.Rows(k).Item(2)) - f_start_value
             Next k
-            ' The loop sums end − start + 1 samples and divides by end − start. Example: start 100
-            ' and end 104 sum 5 samples and divide by 4. The check above keeps the divisor at 1 or
-            ' more.
-            favg = favg / (f_end_position - f_start_position)
+            ' The loop sums end − start + 1 samples and divides by that count. Example: start 100
+            ' and end 104 sum 5 samples and divide by 5.
+            favg = favg / (f_end_position - f_start_position + 1)
 
             ito = 0
             ' Trapezoid rule over each pair of neighbouring rows, using their own time gap, so
@@ -954,8 +953,8 @@ Partial Public Class GARVEVEL_APP
             For k As Integer = f_start_position To f_end_position Step 1
                 favg += Double.Parse(dt_T2.Rows(k).Item(3)) - f_start_value
             Next k
-            ' Same divisor as channel A: end − start, not the sample count.
-            favg = favg / (f_end_position - f_start_position)
+            ' Same divisor as channel A: the sample count, end − start + 1.
+            favg = favg / (f_end_position - f_start_position + 1)
 
             ito = 0
             For k As Integer = f_start_position To f_end_position - 1 Step 1
@@ -1291,9 +1290,8 @@ Partial Public Class GARVEVEL_APP
             For k As Integer = f_start_position To f_end_position Step 1
                 favg = favg + Double.Parse(dt_T2.Rows(k).Item(4))
             Next k
-            ' Same divisor rule as for the force channels. The range check above keeps it at 1 or
-            ' more.
-            favg = favg / (f_end_position - f_start_position)
+            ' Same divisor rule as for the force channels.
+            favg = favg / (f_end_position - f_start_position + 1)
 
             fmax_value = Math.Round(fmax_value, 2)
             fmax_time = Math.Round(fmax_time, 2)
@@ -1493,7 +1491,7 @@ Partial Public Class GARVEVEL_APP
             For k As Integer = f_start_position To f_end_position Step 1
                 favg = favg + Double.Parse(dt_T2.Rows(k).Item(5))
             Next k
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
 
             fmax_value = Math.Round(fmax_value, 2)
             fmax_time = Math.Round(fmax_time, 2)

@@ -147,6 +147,8 @@ Partial Public Class GARVEVEL_APP
                   Date.Now.Minute.ToString + "_" +
                   Date.Now.Second.ToString +
                   ".png", Imaging.ImageFormat.Png)
+        Gfx.Dispose()
+        Bmp.Dispose()
         System.Diagnostics.Process.Start("explorer.exe", Directory.GetCurrentDirectory())
 
     End Sub
@@ -177,24 +179,26 @@ Partial Public Class GARVEVEL_APP
             If OpenFileDialog1.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                 Dim fileReader As System.IO.StreamReader
                 fileReader = New System.IO.StreamReader(OpenFileDialog1.FileName)
+                Using fileReader
 
-                ' Seeded with a non-empty value starting with an apostrophe, so the loop is
-                ' entered and the first pass only reads a line.
-                line = "''''"
-                ' Reading stops at the first empty line as well as at end of file, since the
-                ' Nothing returned by ReadLine compares equal to "". Anything after a blank line
-                ' is ignored.
-                While Not line = ""
-                    Application.[DoEvents]()
-                    If Not Strings.Left(line, 1) = "'" Then
-                        TempBuffer = System.Text.ASCIIEncoding.ASCII.GetBytes(line)
-                        PortDataReceived_T3()
-                        line = fileReader.ReadLine
-                    Else
-                        line = fileReader.ReadLine
-                    End If
-                End While
-                fileReader.Close()
+                    ' Seeded with a non-empty value starting with an apostrophe, so the loop is
+                    ' entered and the first pass only reads a line.
+                    line = "''''"
+                    ' Reading stops at the first empty line as well as at end of file, since the
+                    ' Nothing returned by ReadLine compares equal to "". Anything after a blank line
+                    ' is ignored.
+                    While Not line = ""
+                        Application.[DoEvents]()
+                        If Not Strings.Left(line, 1) = "'" Then
+                            TempBuffer = System.Text.ASCIIEncoding.ASCII.GetBytes(line)
+                            PortDataReceived_T3()
+                            line = fileReader.ReadLine
+                        Else
+                            line = fileReader.ReadLine
+                        End If
+                    End While
+                    fileReader.Close()
+                End Using
             End If
         Catch ex As Exception
             MsgBox("THE FILE COULD NOT BE OPENED" & vbCrLf & "Error message:" & _

@@ -337,7 +337,7 @@ Partial Public Class GARVEVEL_APP
             Next
             ' The check above guarantees f_end_position > f_start_position, so the divisor is at
             ' least 1.
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
             'CALCULATE Ito/sec.N
             ito = 0
             For i As Integer = f_start_position To f_end_position - 1
@@ -906,7 +906,7 @@ Partial Public Class GARVEVEL_APP
                 favg = favg + (Double.Parse(dt_T3.Rows(i).Item(3)) - f_start_value)
             Next
             ' The check above guarantees the divisor is at least 1.
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
             'CALCULATE Ito/sec.N
             ito = 0
             For i As Integer = f_start_position To f_end_position - 1
@@ -1213,7 +1213,7 @@ Partial Public Class GARVEVEL_APP
             Next
             ' Safe from division by zero only because the check above ensures the end is after the
             ' start.
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
             'DISPLAY LABELS ON THE STATUS BAR
             fmax_value = Math.Round(fmax_value, 2)
             fmax_time = Math.Round(fmax_time, 2)
@@ -1389,7 +1389,7 @@ Partial Public Class GARVEVEL_APP
             For i As Integer = f_start_position To f_end_position
                 favg = favg + Double.Parse(dt_T3.Rows(i).Item(5))
             Next
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
             'DISPLAY LABELS ON THE STATUS BAR
             fmax_value = Math.Round(fmax_value, 2)
             fmax_time = Math.Round(fmax_time, 2)

@@ -167,6 +167,8 @@ Partial Public Class GARVEVEL_APP
         ' Date parts are not zero-padded, so month 3 and minute 7 appear as "3" and "7" and names
         ' do not sort by time.
         screenBitmap.Save(Directory.GetCurrentDirectory() & IO.Path.DirectorySeparatorChar & "GLCD_THRUST_STAND_T4_" & DateTime.Now.Year & "_" & DateTime.Now.Month & "_" & DateTime.Now.Day & "_" & DateTime.Now.Hour & "_" & DateTime.Now.Minute & "_" & DateTime.Now.Second & ".png", Imaging.ImageFormat.Png)
+        graphic.Dispose()
+        screenBitmap.Dispose()
         Process.Start("explorer.exe", Directory.GetCurrentDirectory())
     End Sub
 
@@ -197,26 +199,28 @@ Partial Public Class GARVEVEL_APP
         Try
             If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
                 file = New System.IO.StreamReader(OpenFileDialog1.FileName)
+                Using file
 
-                ' The seed starts with a quote, so the first pass only reads the first real line.
-                ' Reading stops at the first blank line or at end of file, because ReadLine then
-                ' returns Nothing, which compares equal to "".
-                line = "''''"
+                    ' The seed starts with a quote, so the first pass only reads the first real line.
+                    ' Reading stops at the first blank line or at end of file, because ReadLine then
+                    ' returns Nothing, which compares equal to "".
+                    line = "''''"
 
-                While Not line = ""
-                    ' DoEvents keeps the window painting while long files are read.
-                    Application.DoEvents()
-                    If Not Strings.Left(line, 1) = "'" Then
-                        ' ASCII encoding turns any non-ASCII character into "?", which then fails
-                        ' the numeric parse.
-                        TempBuffer = ASCII.GetBytes(line)
-                        PortDataReceived_T4()
-                        line = file.ReadLine
-                    Else
-                        line = file.ReadLine
-                    End If
-                End While
-                file.Close()
+                    While Not line = ""
+                        ' DoEvents keeps the window painting while long files are read.
+                        Application.DoEvents()
+                        If Not Strings.Left(line, 1) = "'" Then
+                            ' ASCII encoding turns any non-ASCII character into "?", which then fails
+                            ' the numeric parse.
+                            TempBuffer = ASCII.GetBytes(line)
+                            PortDataReceived_T4()
+                            line = file.ReadLine
+                        Else
+                            line = file.ReadLine
+                        End If
+                    End While
+                    file.Close()
+                End Using
             End If
         Catch ex As Exception
             MsgBox("THE FILE COULD NOT BE OPENED" + ControlChars.NewLine + "Error message:" + ControlChars.NewLine + ControlChars.NewLine + ex.Message, , "ERROR")
@@ -240,8 +244,9 @@ Partial Public Class GARVEVEL_APP
 
             CH = line.Split(StringSeparators, StringSplitOptions.None)
 
-            ' The split must give at least five fields. Each field moves up one slot, so CH(5)
-            ' takes the fifth field and CH(0) is left free for the row counter.
+            ' The split must give at least six fields (five and the empty one after the trailing
+            ' ";"). Each field moves up one slot, so CH(5) takes the fifth field and CH(0) is left
+            ' free for the row counter.
             For i = 5 To 1 Step -1
                 CH(i) = CH(i - 1)
             Next i

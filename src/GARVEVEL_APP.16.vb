@@ -367,7 +367,7 @@ Partial Public Class GARVEVEL_APP
             For T4_ii = f_start_position To f_end_position
                 favg = favg + Double.Parse(dt_T4.Rows(T4_ii).Item(2)) - f_start_value
             Next T4_ii
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
 
 
             ito = 0
@@ -1034,7 +1034,7 @@ Partial Public Class GARVEVEL_APP
             For T4_ii = f_start_position To f_end_position
                 favg = favg + Double.Parse(dt_T4.Rows(T4_ii).Item(3)) - f_start_value
             Next T4_ii
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
 
 
             ito = 0
@@ -1408,7 +1408,7 @@ Partial Public Class GARVEVEL_APP
             For T4_ii = f_start_position To f_end_position
                 favg = favg + Double.Parse(dt_T4.Rows(T4_ii).Item(4))
             Next T4_ii
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
 
             fmax_value = Math.Round(fmax_value, 2)
             fmax_time = Math.Round(fmax_time, 2)
@@ -1616,7 +1616,7 @@ Partial Public Class GARVEVEL_APP
             For T4_ii = f_start_position To f_end_position
                 favg = favg + Double.Parse(dt_T4.Rows(T4_ii).Item(5))
             Next T4_ii
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
 
             fmax_value = Math.Round(fmax_value, 2)
             fmax_time = Math.Round(fmax_time, 2)

@@ -219,6 +219,8 @@ Partial Public Class GARVEVEL_APP
         ' text. The current directory can be the folder last browsed in the open dialog.
         Bmp_T5.Save(Directory.GetCurrentDirectory & IO.Path.DirectorySeparatorChar & "GLCD_THRUST_STAND_T5_" & DateTime.Now.Year & "_" & DateTime.Now.Month & "_" & DateTime.Now.Day & "_" & DateTime.Now.Hour & "_" & DateTime.Now.Minute & "_" & DateTime.Now.Second & ".png", System.Drawing.Imaging.ImageFormat.Png)
 
+        graphicsImage.Dispose()
+        Bmp_T5.Dispose()
         System.Diagnostics.Process.Start("explorer.exe", System.IO.Directory.GetCurrentDirectory)
     End Sub
 
@@ -249,29 +251,31 @@ Partial Public Class GARVEVEL_APP
         Try
             If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
                 Dim objReader As New System.IO.StreamReader(OpenFileDialog1.FileName)
-                ' Starts as a comment so the loop is entered and the first pass only reads the
-                ' first real line. ReadLine returns Nothing at end of file, which VB compares
-                ' equal to "", so the loop stops there. It also stops at the first blank line and
-                ' drops everything after it.
-                line = "''''"
-                'Do until there are no more lines in the file
-                Do While line <> ""
-                    ' Keeps the form responsive on long files, but also lets other buttons run
-                    ' mid-load against the same fields.
-                    Application.DoEvents()
+                Using objReader
+                    ' Starts as a comment so the loop is entered and the first pass only reads the
+                    ' first real line. ReadLine returns Nothing at end of file, which VB compares
+                    ' equal to "", so the loop stops there. It also stops at the first blank line and
+                    ' drops everything after it.
+                    line = "''''"
+                    'Do until there are no more lines in the file
+                    Do While line <> ""
+                        ' Keeps the form responsive on long files, but also lets other buttons run
+                        ' mid-load against the same fields.
+                        Application.DoEvents()
 
-                    '---- CHECK IF IS A COMMENT WITH THE FIRST CHARACTER THAT
-                    'MUST BE AN APOSTROPHE
+                        '---- CHECK IF IS A COMMENT WITH THE FIRST CHARACTER THAT
+                        'MUST BE AN APOSTROPHE
 
-                    If Microsoft.VisualBasic.Left(line, 1) = "'" Then
-                        line = objReader.ReadLine()  'read-------------------
-                    Else
-                        TempBuffer = System.Text.Encoding.ASCII.GetBytes(line)
-                        PortDataReceived_T5()
-                        line = objReader.ReadLine()  'read-------------------
-                    End If
-                Loop
-                objReader.Close()
+                        If Microsoft.VisualBasic.Left(line, 1) = "'" Then
+                            line = objReader.ReadLine()  'read-------------------
+                        Else
+                            TempBuffer = System.Text.Encoding.ASCII.GetBytes(line)
+                            PortDataReceived_T5()
+                            line = objReader.ReadLine()  'read-------------------
+                        End If
+                    Loop
+                    objReader.Close()
+                End Using
             End If
         Catch ex As Exception
             ' Errors thrown in PortDataReceived_T5 land here too, leaving the rows loaded so far

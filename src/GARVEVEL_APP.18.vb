@@ -460,7 +460,7 @@ Partial Public Class GARVEVEL_APP
 
             End If
 
-            ' The window must span at least two rows. The average divides by end - start, and the
+            ' The window must span at least two rows. The average divides by end - start + 1, and the
             ' padding below reads row start + 1, which this check guarantees exists. With an
             ' OK-only box MsgBox always returns vbOK, so the sub always exits here.
             If f_start_position = f_end_position Or f_start_position >= f_end_position Then
@@ -490,7 +490,7 @@ Partial Public Class GARVEVEL_APP
 
             Next
 
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
 
             ' Total impulse by the trapezoid rule over baseline-relative thrust. Each step adds
             ' the mean of two neighbouring samples times their own time gap, so uneven sampling is
@@ -1254,7 +1254,7 @@ Partial Public Class GARVEVEL_APP
 
             Next
 
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
 
             ito = 0
             For i = f_start_position To f_end_position - 1
@@ -1635,7 +1635,7 @@ Partial Public Class GARVEVEL_APP
 
             Next
 
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
 
 
             fmax_value = Math.Round(fmax_value, 2)
@@ -1876,7 +1876,7 @@ Partial Public Class GARVEVEL_APP
 
             Next
 
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
 
 
             fmax_value = Math.Round(fmax_value, 2)

@@ -193,6 +193,8 @@ Partial Public Class GARVEVEL_APP
         ' Date parts are not zero-padded and resolve only to the second. Two captures in the same
         ' second use the same file name.
         img.Save(Directory.GetCurrentDirectory() & IO.Path.DirectorySeparatorChar & "GLCD_THRUST_STAND_T6_" & System.DateTime.Now.Year & "_" & System.DateTime.Now.Month & "_" & System.DateTime.Now.Day & "_" & System.DateTime.Now.Hour & "_" & System.DateTime.Now.Minute & "_" & System.DateTime.Now.Second & ".png", Imaging.ImageFormat.Png)
+        graph.Dispose()
+        img.Dispose()
         System.Diagnostics.Process.Start("explorer.exe", Directory.GetCurrentDirectory())
     End Sub
 #End Region
@@ -223,27 +225,29 @@ Partial Public Class GARVEVEL_APP
         Try
             If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Dim objReader As StreamReader = New StreamReader(OpenFileDialog1.FileName)
+                Using objReader
 
-                ' Seeded with a comment marker so the first pass only reads the first line and
-                ' processes nothing.
-                line = "''''"
-                ' ReadLine returns Nothing at end of file, and Nothing equals "" in a VB string
-                ' comparison. Reading therefore stops at end of file or at the first blank line,
-                ' and nothing after a blank line is loaded.
-                Do Until line = ""
-                    Application.DoEvents()
+                    ' Seeded with a comment marker so the first pass only reads the first line and
+                    ' processes nothing.
+                    line = "''''"
+                    ' ReadLine returns Nothing at end of file, and Nothing equals "" in a VB string
+                    ' comparison. Reading therefore stops at end of file or at the first blank line,
+                    ' and nothing after a blank line is loaded.
+                    Do Until line = ""
+                        Application.DoEvents()
 
-                    If Not Strings.Left(line, 1) = "'" Then
-                        ' Characters outside ASCII become "?" here.
-                        TempBuffer = Encoding.ASCII.GetBytes(line)
-                        PortDataReceived_T6()
-                        line = objReader.ReadLine()
-                    Else
-                        line = objReader.ReadLine()
-                    End If
-                Loop
+                        If Not Strings.Left(line, 1) = "'" Then
+                            ' Characters outside ASCII become "?" here.
+                            TempBuffer = Encoding.ASCII.GetBytes(line)
+                            PortDataReceived_T6()
+                            line = objReader.ReadLine()
+                        Else
+                            line = objReader.ReadLine()
+                        End If
+                    Loop
 
-                objReader.Close()
+                    objReader.Close()
+                End Using
             End If
         Catch ex As Exception
             MsgBox("THE FILE COULD NOT BE OPENED" & vbNewLine & _

@@ -345,10 +345,9 @@ Partial Public Class GARVEVEL_APP
             For a = f_start_position To f_end_position
                 favg = favg + ((Double.Parse(dt_T6.Rows(a).Item(2))) - (f_start_value))
             Next
-            ' The loop above sums end-start+1 samples, while this divides by end-start, the number
-            ' of intervals. For rows 10 to 14, five values are divided by 4. The guard above keeps
-            ' the divisor at 1 or more.
-            favg = favg / (f_end_position - f_start_position)
+            ' The loop above sums end-start+1 samples, and this divides by that count. For rows 10
+            ' to 14, five values are divided by 5.
+            favg = favg / (f_end_position - f_start_position + 1)
 
             ito = 0.0
             For a = f_start_position To (f_end_position - 1)
@@ -952,7 +951,7 @@ Partial Public Class GARVEVEL_APP
             For a = f_start_position To f_end_position
                 favg = favg + ((Double.Parse(dt_T6.Rows(a).Item(3))) - (f_start_value))
             Next
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
 
             ito = 0.0
             For a = f_start_position To (f_end_position - 1)
@@ -1279,8 +1278,8 @@ Partial Public Class GARVEVEL_APP
             For a = f_start_position To f_end_position
                 favg = favg + ((Double.Parse(dt_T6.Rows(a).Item(4))))
             Next
-            ' Same end-start+1 samples over an end-start divisor as for channel A.
-            favg = favg / (f_end_position - f_start_position)
+            ' Same end-start+1 samples over an end-start+1 divisor as for channel A.
+            favg = favg / (f_end_position - f_start_position + 1)
 
             fmax_value = Math.Round(fmax_value, 2)
             fmax_time = Math.Round(fmax_time, 2)
@@ -1477,7 +1476,7 @@ Partial Public Class GARVEVEL_APP
             For a = f_start_position To f_end_position
                 favg = favg + ((Double.Parse(dt_T6.Rows(a).Item(5))))
             Next
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
 
             fmax_value = Math.Round(fmax_value, 2)
             fmax_time = Math.Round(fmax_time, 2)

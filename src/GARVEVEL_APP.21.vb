@@ -137,6 +137,8 @@ Partial Public Class GARVEVEL_APP
         ' The date fields are not zero-padded, so file names do not sort by time. Two shots taken
         ' in the same second use the same name.
         ScreenLayer.Save(Directory.GetCurrentDirectory & IO.Path.DirectorySeparatorChar & "GLCD_THRUST_STAND_T7_" & Date.Now.Year & "_" & Date.Now.Month & "_" & Date.Now.Day & "_" & Date.Now.Hour & "_" & Date.Now.Minute & "_" & Date.Now.Second & ".png", System.Drawing.Imaging.ImageFormat.Png)
+        Drawing.Dispose()
+        ScreenLayer.Dispose()
         System.Diagnostics.Process.Start("explorer.exe", Directory.GetCurrentDirectory)
     End Sub
 
@@ -168,28 +170,30 @@ Partial Public Class GARVEVEL_APP
             If OpenFileDialog1.ShowDialog = System.Windows.Forms.DialogResult.OK Then
 
                 StreamReader1 = New StreamReader(OpenFileDialog1.FileName)
+                Using StreamReader1
 
-                ' This primer starts with a quote so the first pass counts as a comment and only
-                ' fetches the real first line.
-                line = "''''"
+                    ' This primer starts with a quote so the first pass counts as a comment and only
+                    ' fetches the real first line.
+                    line = "''''"
 
-                ' Loading stops at end of file, because ReadLine returns Nothing and Nothing
-                ' equals "" in VB. It also stops at the first blank line, so rows after a blank
-                ' line are never read.
-                Do Until line = ""
-                    ' This keeps the window repainting while a long file is read.
-                    Application.DoEvents()
-                    If Strings.Left(line, 1) <> "'" Then
-                        ' Rows reach the shared parser through TempBuffer. The ASCII round trip
-                        ' turns any non-ASCII character into '?'.
-                        TempBuffer = System.Text.Encoding.ASCII.GetBytes(line)
-                        PortDataReceived_T7()
-                        line = StreamReader1.ReadLine
-                    Else
-                        line = StreamReader1.ReadLine
-                    End If
-                Loop
-                StreamReader1.Close()
+                    ' Loading stops at end of file, because ReadLine returns Nothing and Nothing
+                    ' equals "" in VB. It also stops at the first blank line, so rows after a blank
+                    ' line are never read.
+                    Do Until line = ""
+                        ' This keeps the window repainting while a long file is read.
+                        Application.DoEvents()
+                        If Strings.Left(line, 1) <> "'" Then
+                            ' Rows reach the shared parser through TempBuffer. The ASCII round trip
+                            ' turns any non-ASCII character into '?'.
+                            TempBuffer = System.Text.Encoding.ASCII.GetBytes(line)
+                            PortDataReceived_T7()
+                            line = StreamReader1.ReadLine
+                        Else
+                            line = StreamReader1.ReadLine
+                        End If
+                    Loop
+                    StreamReader1.Close()
+                End Using
             End If
 
         Catch ex As Exception

@@ -392,7 +392,7 @@ Partial Public Class GARVEVEL_APP
                 f_end_time = Double.Parse(dt_T7.Rows(f_end_position)(1)) - f_start_time
             End If
 
-            ' This also keeps the divisions by (f_end_position - f_start_position) below from
+            ' This also keeps the divisions by (f_end_position - f_start_position + 1) below from
             ' being zero or negative. A MsgBox with only an OK button always returns Ok, so this
             ' always leaves the whole method and no later channel is processed.
             If f_start_position = f_end_position Or f_start_position >= f_end_position Then
@@ -420,7 +420,7 @@ Partial Public Class GARVEVEL_APP
                 favg = favg + Double.Parse(dt_T7.Rows(ix_a)(2)) - f_start_value
 
             Next
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
             ito = 0
             For ix_a As Integer = f_start_position To f_end_position - 1
 
@@ -1109,7 +1109,7 @@ Partial Public Class GARVEVEL_APP
                 favg = favg + Double.Parse(dt_T7.Rows(ix_a)(3)) - f_start_value
 
             Next
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
             ito = 0
             For ix_a As Integer = f_start_position To f_end_position - 1
 
@@ -1454,7 +1454,7 @@ Partial Public Class GARVEVEL_APP
                 favg = favg + Double.Parse(dt_T7.Rows(ix_a)(4))
 
             Next
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
 
             fmax_value = Math.Round(fmax_value, 2)
             fmax_time = Math.Round(fmax_time, 2)
@@ -1663,7 +1663,7 @@ Partial Public Class GARVEVEL_APP
                 favg = favg + Double.Parse(dt_T7.Rows(ix_a)(5))
 
             Next
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
 
             fmax_value = Math.Round(fmax_value, 2)
             fmax_time = Math.Round(fmax_time, 2)

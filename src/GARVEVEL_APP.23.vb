@@ -150,6 +150,8 @@ Partial Public Class GARVEVEL_APP
         ' plot:
         imageToSave.Save(IO.Directory.GetCurrentDirectory & IO.Path.DirectorySeparatorChar & "GLCD_THRUST_STAND_T8_" & Date.Now.Year & "_" & Date.Now.Month & "_" & Date.Now.Day & "_" & Date.Now.Hour & "_" & Date.Now.Minute & "_" & Date.Now.Second & ".png", System.Drawing.Imaging.ImageFormat.Png)
         ' Opens the folder the image was just saved to.
+        g.Dispose()
+        imageToSave.Dispose()
         Process.Start("explorer.exe", IO.Directory.GetCurrentDirectory)
     End Sub
     Private Sub Button_OPEN_T8_Click(sender As System.Object, e As System.EventArgs) Handles Button_OPEN_T8.Click
@@ -178,27 +180,29 @@ Partial Public Class GARVEVEL_APP
             If OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 Dim fileReader As System.IO.StreamReader
                 fileReader = New System.IO.StreamReader(OpenFileDialog1.FileName)
+                Using fileReader
 
-                ' A dummy comment line makes the loop run once. The first pass only reads the
-                ' first real line.
-                line = "''''"
+                    ' A dummy comment line makes the loop run once. The first pass only reads the
+                    ' first real line.
+                    line = "''''"
 
-                ' ReadLine returns Nothing at end of file, and Nothing compares equal to "". The
-                ' loop therefore stops at end of file or at the first blank line, and anything
-                ' after a blank line is ignored.
-                While (line <> "")
-                    ' Lets the form repaint while a long file is read.
-                    Application.DoEvents()
-                    If Microsoft.VisualBasic.Left(line, 1) <> "'" Then
-                        TempBuffer = System.Text.Encoding.ASCII.GetBytes(line)
-                        PortDataReceived_T8()
-                        line = fileReader.ReadLine
-                    Else
-                        line = fileReader.ReadLine
-                    End If
-                End While
+                    ' ReadLine returns Nothing at end of file, and Nothing compares equal to "". The
+                    ' loop therefore stops at end of file or at the first blank line, and anything
+                    ' after a blank line is ignored.
+                    While (line <> "")
+                        ' Lets the form repaint while a long file is read.
+                        Application.DoEvents()
+                        If Microsoft.VisualBasic.Left(line, 1) <> "'" Then
+                            TempBuffer = System.Text.Encoding.ASCII.GetBytes(line)
+                            PortDataReceived_T8()
+                            line = fileReader.ReadLine
+                        Else
+                            line = fileReader.ReadLine
+                        End If
+                    End While
 
-                fileReader.Close()
+                    fileReader.Close()
+                End Using
             End If
         Catch ex As Exception
             MsgBox("THE FILE COULD NOT BE OPENED" & vbCrLf & "Error message:" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.OkOnly, "ERROR")

@@ -357,7 +357,7 @@ Partial Public Class GARVEVEL_APP
                 favg = favg + (Double.Parse(dt_T8.Rows(n).Item(2)) - f_start_value)
             Next
             ' The divisor is at least 1 because the check above requires end > start.
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
             '' FINDING THE Ito
             ito = 0
             ' Total impulse uses the trapezoid rule over each interval's own time step, so uneven
@@ -961,7 +961,7 @@ Partial Public Class GARVEVEL_APP
                 favg = favg + (Double.Parse(dt_T8.Rows(n).Item(3)) - f_start_value)
             Next
             ' The divisor is at least 1 because of the check above.
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
             '' FINDING THE Ito
             ito = 0
             ' Same trapezoid impulse as channel A, on column 3.
@@ -1287,7 +1287,7 @@ Partial Public Class GARVEVEL_APP
             Next
             ' Averages the raw column 4 readings. The divisor is at least 1 because of the check
             ' above.
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
             '' SUMMARY RESULTS
             fmax_value = Math.Round(fmax_value, 2)
             fmax_time = Math.Round(fmax_time, 2)
@@ -1469,7 +1469,7 @@ Partial Public Class GARVEVEL_APP
                 favg = favg + Double.Parse(dt_T8.Rows(n).Item(5))
             Next
             ' The divisor is at least 1 because of the start-before-end check.
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
             '' SUMMARY RESULTS
             fmax_value = Math.Round(fmax_value, 2)
             fmax_time = Math.Round(fmax_time, 2)

@@ -458,6 +458,8 @@ Partial Public Class GARVEVEL_APP
         Dim gr As Graphics = Graphics.FromImage(bm)
         gr.CopyFromScreen(Location.X, Location.Y, 0, 0, Size, CopyPixelOperation.SourceCopy)
         bm.Save(Directory.GetCurrentDirectory() + IO.Path.DirectorySeparatorChar + "GLCD_THRUST_STAND_SUMMARY_" + CStr(Date.Now.Year) + "_" + CStr(Date.Now.Month) + "_" + CStr(Date.Now.Day) + "_" + CStr(Date.Now.Hour) + "_" + CStr(Date.Now.Minute) + "_" + CStr(Date.Now.Second) + ".png", System.Drawing.Imaging.ImageFormat.Png)
+        gr.Dispose()
+        bm.Dispose()
         Process.Start("explorer.exe", Directory.GetCurrentDirectory())
     End Sub
 #End Region

@@ -35,10 +35,9 @@ Partial Public Class GARVEVEL_APP
 
         If RadioButton_Real_Time.Checked = True And (CheckBox_CHA.Checked = True Or CheckBox_CHB.Checked = True Or CheckBox_CHC.Checked = True Or CheckBox_CHT.Checked = True) And realtime = 1 And TextBox_Output.Text <> "" And apply_button = 1 Then
 
-            ' A typed Ymin or Ymax applies to all four channels, not only the visible one. CDbl
-            ' throws on text that is not a number, and then the handler stops before the remaining
-            ' channels are updated.
-            If TextBox_Ymin.Text <> "" Then
+            ' A typed Ymin or Ymax applies to all four channels, not only the visible one. Text
+            ' that is not a number, such as a lone "-" while typing, is treated as an empty box.
+            If IsNumeric(TextBox_Ymin.Text) Then
                 CH2_live_y_min = CDbl(TextBox_Ymin.Text)
             Else
                 ' dt must hold at least one row here, since index Count - 1 is -1 on an empty
@@ -51,18 +50,18 @@ Partial Public Class GARVEVEL_APP
                     If CH2_live_y_min > 0 Then
                         CH2_live_y_min = CH2_live_y_min - Math.Abs(CH2_live_y_min * 0.005)
                     Else
-                        CH2_live_y_min = CH2_live_y_min + Math.Abs(CH2_live_y_min * 0.005)
+                        CH2_live_y_min = CH2_live_y_min + CH2_live_y_min * 0.005
                     End If
                 Else
                     CH2_live_y_min = CH2_live_y_min_abs
                     If CH2_live_y_min > 0 Then
                         CH2_live_y_min = CH2_live_y_min - Math.Abs(CH2_live_y_min * 0.005)
                     Else
-                        CH2_live_y_min = CH2_live_y_min + Math.Abs(CH2_live_y_min * 0.005)
+                        CH2_live_y_min = CH2_live_y_min + CH2_live_y_min * 0.005
                     End If
                 End If
             End If
-            If TextBox_Ymax.Text <> "" Then
+            If IsNumeric(TextBox_Ymax.Text) Then
                 CH2_live_y_max = CDbl(TextBox_Ymax.Text)
             Else
                 If dt.Rows(dt.Rows.Count - 1)(2) > CH2_live_y_max_abs Then
@@ -72,14 +71,14 @@ Partial Public Class GARVEVEL_APP
                     If CH2_live_y_max > 0 Then
                         CH2_live_y_max = CH2_live_y_max + Math.Abs(CH2_live_y_max * 0.005)
                     Else
-                        CH2_live_y_max = CH2_live_y_max - Math.Abs(CH2_live_y_max * 0.005)
+                        CH2_live_y_max = CH2_live_y_max - CH2_live_y_max * 0.005
                     End If
                 Else
                     CH2_live_y_max = CH2_live_y_max_abs
                     If CH2_live_y_max > 0 Then
                         CH2_live_y_max = CH2_live_y_max + Math.Abs(CH2_live_y_max * 0.005)
                     Else
-                        CH2_live_y_max = CH2_live_y_max - Math.Abs(CH2_live_y_max * 0.005)
+                        CH2_live_y_max = CH2_live_y_max - CH2_live_y_max * 0.005
                     End If
                 End If
             End If
@@ -151,7 +150,7 @@ Partial Public Class GARVEVEL_APP
             Chart1.Series("CHA").ToolTip = "#AXISLABEL : #VALY"
             '
             'CHB
-            If TextBox_Ymin.Text <> "" Then
+            If IsNumeric(TextBox_Ymin.Text) Then
                 ' CHB repeats the CHA steps on column 3, with the 2-unit margin added before the
                 ' equality test.
                 CH3_live_y_min = CDbl(TextBox_Ymin.Text)
@@ -162,18 +161,18 @@ Partial Public Class GARVEVEL_APP
                     If CH3_live_y_min > 0 Then
                         CH3_live_y_min = CH3_live_y_min - Math.Abs(CH3_live_y_min * 0.005)
                     Else
-                        CH3_live_y_min = CH3_live_y_min + Math.Abs(CH3_live_y_min * 0.005)
+                        CH3_live_y_min = CH3_live_y_min + CH3_live_y_min * 0.005
                     End If
                 Else
                     CH3_live_y_min = CH3_live_y_min_abs
                     If CH3_live_y_min > 0 Then
                         CH3_live_y_min = CH3_live_y_min - Math.Abs(CH3_live_y_min * 0.005)
                     Else
-                        CH3_live_y_min = CH3_live_y_min + Math.Abs(CH3_live_y_min * 0.005)
+                        CH3_live_y_min = CH3_live_y_min + CH3_live_y_min * 0.005
                     End If
                 End If
             End If
-            If TextBox_Ymax.Text <> "" Then
+            If IsNumeric(TextBox_Ymax.Text) Then
                 CH3_live_y_max = CDbl(TextBox_Ymax.Text)
             Else
                 If dt.Rows(dt.Rows.Count - 1)(3) > CH3_live_y_max_abs Then
@@ -182,14 +181,14 @@ Partial Public Class GARVEVEL_APP
                     If CH3_live_y_max > 0 Then
                         CH3_live_y_max = CH3_live_y_max + Math.Abs(CH3_live_y_max * 0.005)
                     Else
-                        CH3_live_y_max = CH3_live_y_max - Math.Abs(CH3_live_y_max * 0.005)
+                        CH3_live_y_max = CH3_live_y_max - CH3_live_y_max * 0.005
                     End If
                 Else
                     CH3_live_y_max = CH3_live_y_max_abs
                     If CH3_live_y_max > 0 Then
                         CH3_live_y_max = CH3_live_y_max + Math.Abs(CH3_live_y_max * 0.005)
                     Else
-                        CH3_live_y_max = CH3_live_y_max - Math.Abs(CH3_live_y_max * 0.005)
+                        CH3_live_y_max = CH3_live_y_max - CH3_live_y_max * 0.005
                     End If
                 End If
             End If
@@ -242,7 +241,7 @@ Partial Public Class GARVEVEL_APP
             Chart1.Series("CHB").ToolTip = "#AXISLABEL : #VALY"
             '
             'CHC
-            If TextBox_Ymin.Text <> "" Then
+            If IsNumeric(TextBox_Ymin.Text) Then
                 ' CHC repeats the steps on column 4, with the 1-unit margin used only for equal
                 ' limits.
                 CH4_live_y_min = CDbl(TextBox_Ymin.Text)
@@ -253,18 +252,18 @@ Partial Public Class GARVEVEL_APP
                     If CH4_live_y_min > 0 Then
                         CH4_live_y_min = CH4_live_y_min - Math.Abs(CH4_live_y_min * 0.005)
                     Else
-                        CH4_live_y_min = CH4_live_y_min + Math.Abs(CH4_live_y_min * 0.005)
+                        CH4_live_y_min = CH4_live_y_min + CH4_live_y_min * 0.005
                     End If
                 Else
                     CH4_live_y_min = CH4_live_y_min_abs
                     If CH4_live_y_min > 0 Then
                         CH4_live_y_min = CH4_live_y_min - Math.Abs(CH4_live_y_min * 0.005)
                     Else
-                        CH4_live_y_min = CH4_live_y_min + Math.Abs(CH4_live_y_min * 0.005)
+                        CH4_live_y_min = CH4_live_y_min + CH4_live_y_min * 0.005
                     End If
                 End If
             End If
-            If TextBox_Ymax.Text <> "" Then
+            If IsNumeric(TextBox_Ymax.Text) Then
                 CH4_live_y_max = CDbl(TextBox_Ymax.Text)
             Else
                 If dt.Rows(dt.Rows.Count - 1)(4) > CH4_live_y_max_abs Then
@@ -273,14 +272,14 @@ Partial Public Class GARVEVEL_APP
                     If CH4_live_y_max > 0 Then
                         CH4_live_y_max = CH4_live_y_max + Math.Abs(CH4_live_y_max * 0.005)
                     Else
-                        CH4_live_y_max = CH4_live_y_max - Math.Abs(CH4_live_y_max * 0.005)
+                        CH4_live_y_max = CH4_live_y_max - CH4_live_y_max * 0.005
                     End If
                 Else
                     CH4_live_y_max = CH4_live_y_max_abs
                     If CH4_live_y_max > 0 Then
                         CH4_live_y_max = CH4_live_y_max + Math.Abs(CH4_live_y_max * 0.005)
                     Else
-                        CH4_live_y_max = CH4_live_y_max - Math.Abs(CH4_live_y_max * 0.005)
+                        CH4_live_y_max = CH4_live_y_max - CH4_live_y_max * 0.005
                     End If
                 End If
             End If
@@ -333,7 +332,7 @@ Partial Public Class GARVEVEL_APP
 
             '
             ' CHT
-            If TextBox_Ymin.Text <> "" Then
+            If IsNumeric(TextBox_Ymin.Text) Then
                 ' CHT repeats the CHC steps on column 5. Its labels carry no unit.
                 CH5_live_y_min = CDbl(TextBox_Ymin.Text)
             Else
@@ -343,18 +342,18 @@ Partial Public Class GARVEVEL_APP
                     If CH5_live_y_min > 0 Then
                         CH5_live_y_min = CH5_live_y_min - Math.Abs(CH5_live_y_min * 0.005)
                     Else
-                        CH5_live_y_min = CH5_live_y_min + Math.Abs(CH5_live_y_min * 0.005)
+                        CH5_live_y_min = CH5_live_y_min + CH5_live_y_min * 0.005
                     End If
                 Else
                     CH5_live_y_min = CH5_live_y_min_abs
                     If CH5_live_y_min > 0 Then
                         CH5_live_y_min = CH5_live_y_min - Math.Abs(CH5_live_y_min * 0.005)
                     Else
-                        CH5_live_y_min = CH5_live_y_min + Math.Abs(CH5_live_y_min * 0.005)
+                        CH5_live_y_min = CH5_live_y_min + CH5_live_y_min * 0.005
                     End If
                 End If
             End If
-            If TextBox_Ymax.Text <> "" Then
+            If IsNumeric(TextBox_Ymax.Text) Then
                 CH5_live_y_max = CDbl(TextBox_Ymax.Text)
             Else
                 If dt.Rows(dt.Rows.Count - 1)(5) > CH5_live_y_max_abs Then
@@ -363,14 +362,14 @@ Partial Public Class GARVEVEL_APP
                     If CH5_live_y_max > 0 Then
                         CH5_live_y_max = CH5_live_y_max + Math.Abs(CH5_live_y_max * 0.005)
                     Else
-                        CH5_live_y_max = CH5_live_y_max - Math.Abs(CH5_live_y_max * 0.005)
+                        CH5_live_y_max = CH5_live_y_max - CH5_live_y_max * 0.005
                     End If
                 Else
                     CH5_live_y_max = CH5_live_y_max_abs
                     If CH5_live_y_max > 0 Then
                         CH5_live_y_max = CH5_live_y_max + Math.Abs(CH5_live_y_max * 0.005)
                     Else
-                        CH5_live_y_max = CH5_live_y_max - Math.Abs(CH5_live_y_max * 0.005)
+                        CH5_live_y_max = CH5_live_y_max - CH5_live_y_max * 0.005
                     End If
                 End If
             End If

@@ -376,7 +376,7 @@ ALI12:
                 favg += Double.Parse(dt.Rows(I).Item(2)) - f_start_value
             Next
 
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
 
             ' ito
 
@@ -1041,7 +1041,7 @@ ALI24:
                 favg += Double.Parse(dt.Rows(I).Item(3)) - f_start_value
             Next
 
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
 
             ' ito
 
@@ -1410,7 +1410,7 @@ ALI24:
                 favg += Double.Parse(dt.Rows(I).Item(4))
             Next
 
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
 
             ' These labels replace the thrust results when this channel is checked, because the
             ' label controls are shared.
@@ -1597,7 +1597,7 @@ ALI24:
                 favg += Double.Parse(dt.Rows(I).Item(5))
             Next
 
-            favg = favg / (f_end_position - f_start_position)
+            favg = favg / (f_end_position - f_start_position + 1)
 
             ' This is the last channel handled, so when it is checked its results are the ones
             ' left in the shared labels.

@@ -112,7 +112,7 @@ Partial Public Class GARVEVEL_APP
                    & "'*********************************** INPUT DATA ******************************" & vbCrLf
 
         temp_string_array = TextBox_Notes.Lines
-        For i = 0 To UBound(temp_string_array) - 1
+        For i = 0 To UBound(temp_string_array)
             ' The apostrophe prefix turns each note into a comment line that the loader ignores.
             SaveString = SaveString + "'" + temp_string_array(i) & vbCrLf
         Next
@@ -228,30 +228,32 @@ Partial Public Class GARVEVEL_APP
                 RadioButton_Off_Line.Checked = True
 
                 sr = New StreamReader(OpenFileDialog1.FileName)
-                ' Seeded with a comment marker so the loop is entered; the first pass only reads
-                ' the first line.
-                line = "''''"
-                ' ReadLine returns Nothing at end of file, and VB compares Nothing equal to "", so
-                ' the loop stops at end of file or at the first blank line, whichever comes first.
-                Do While (line <> "")
-                    ' Keeps the window responsive during long files, but it also lets other
-                    ' handlers run in the middle of the load.
-                    Application.DoEvents()
+                Using sr
+                    ' Seeded with a comment marker so the loop is entered; the first pass only reads
+                    ' the first line.
+                    line = "''''"
+                    ' ReadLine returns Nothing at end of file, and VB compares Nothing equal to "", so
+                    ' the loop stops at end of file or at the first blank line, whichever comes first.
+                    Do While (line <> "")
+                        ' Keeps the window responsive during long files, but it also lets other
+                        ' handlers run in the middle of the load.
+                        Application.DoEvents()
 
-                    If Strings.Left(line, 1) <> "'" Then
-                        ' TempBuffer is set before PortDataReceived is called, the same field
-                        ' ReceivedText fills from serial input. Characters outside ASCII become
-                        ' "?".
-                        TempBuffer = Encoding.ASCII.GetBytes(line)
+                        If Strings.Left(line, 1) <> "'" Then
+                            ' TempBuffer is set before PortDataReceived is called, the same field
+                            ' ReceivedText fills from serial input. Characters outside ASCII become
+                            ' "?".
+                            TempBuffer = Encoding.ASCII.GetBytes(line)
 
-                        PortDataReceived()
-                        line = sr.ReadLine()
-                    Else
-                        line = sr.ReadLine()
-                    End If
+                            PortDataReceived()
+                            line = sr.ReadLine()
+                        Else
+                            line = sr.ReadLine()
+                        End If
 
-                Loop
-                sr.Close()
+                    Loop
+                    sr.Close()
+                End Using
             End If
 
         Catch Ex As Exception
@@ -271,6 +273,8 @@ Partial Public Class GARVEVEL_APP
         ' so the second overwrites the first.
         bm.Save(Directory.GetCurrentDirectory() + IO.Path.DirectorySeparatorChar + "GLCD_THRUST_STAND_" + CStr(Date.Now.Year) + "_" + CStr(Date.Now.Month) + "_" + CStr(Date.Now.Day) + "_" + CStr(Date.Now.Hour) + "_" + CStr(Date.Now.Minute) + "_" + CStr(Date.Now.Second) + ".png", System.Drawing.Imaging.ImageFormat.Png)
 
+        gr.Dispose()
+        bm.Dispose()
         Process.Start("explorer.exe", Directory.GetCurrentDirectory())
 
     End Sub
@@ -570,22 +574,26 @@ Partial Public Class GARVEVEL_APP
 
     Private Sub btnConnect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConnect.Click
         Dim newPort As String = cmbPort.Text   'New port
-        ' The text is converted to Integer implicitly; a non-numeric entry throws
-        ' InvalidCastException.
-        Dim newBaud As Integer = cmbBaud.Text   'New baud rate
+        Try
+            ' The text is converted to Integer implicitly; a non-numeric entry throws
+            ' InvalidCastException, which the Catch below reports.
+            Dim newBaud As Integer = cmbBaud.Text   'New baud rate
 
-        SerialPort1.PortName = newPort
-        SerialPort1.BaudRate = newBaud
-        ' 8 data bits, no parity, one stop bit.
-        SerialPort1.Parity = Parity.None
-        SerialPort1.StopBits = StopBits.One
-        SerialPort1.DataBits = 8
+            SerialPort1.PortName = newPort
+            SerialPort1.BaudRate = newBaud
+            ' 8 data bits, no parity, one stop bit.
+            SerialPort1.Parity = Parity.None
+            SerialPort1.StopBits = StopBits.One
+            SerialPort1.DataBits = 8
 
-        ' Open throws if the port is missing or in use; the button states below change only when
-        ' it succeeds.
-        SerialPort1.Open()
-        btnConnect.Enabled = False
-        btnDisconnect.Enabled = True
+            ' Open throws if the port is missing or in use; the button states below change only when
+            ' it succeeds.
+            SerialPort1.Open()
+            btnConnect.Enabled = False
+            btnDisconnect.Enabled = True
+        Catch ex As Exception
+            MsgBox("THE COM PORT COULD NOT BE OPENED" + vbCrLf + "Error message:" + vbCrLf + vbCrLf + ex.Message, MsgBoxStyle.OkOnly, "ERROR")
+        End Try
 
     End Sub
 
@@ -614,7 +622,7 @@ Partial Public Class GARVEVEL_APP
 
             Me.Invoke(x, New Object() {(text)})
         Else
-            TempBuffer = Encoding.ASCII.GetBytes(line)
+            TempBuffer = Encoding.ASCII.GetBytes(text)
 
             ' Each received chunk gets its own CRLF, so a message split across events shows up as
             ' several lines.

@@ -44,6 +44,8 @@ Partial Public Class GARVEVEL_APP
         ' within the same second overwrite each other. The current directory can be changed by a
         ' file dialog.
         img.Save(Directory.GetCurrentDirectory + IO.Path.DirectorySeparatorChar + "GLCD_THRUST_STAND_" + "T1_" + System.DateTime.Now.Year.ToString + "_" + System.DateTime.Now.Month.ToString + "_" + System.DateTime.Now.Day.ToString + "_" + System.DateTime.Now.Hour.ToString + "_" + System.DateTime.Now.Minute.ToString + "_" + System.DateTime.Now.Second.ToString + ".png", ImageFormat.Png)
+        g.Dispose()
+        img.Dispose()
         System.Diagnostics.Process.Start("explorer.exe", Directory.GetCurrentDirectory)
 
     End Sub
@@ -76,32 +78,34 @@ Partial Public Class GARVEVEL_APP
             If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
 
                 Dim reader As StreamReader = New StreamReader(OpenFileDialog1.FileName)
-                ' Seeded with an apostrophe so the first pass skips straight to reading the first
-                ' real line without parsing anything.
-                line = "''''"
+                Using reader
+                    ' Seeded with an apostrophe so the first pass skips straight to reading the first
+                    ' real line without parsing anything.
+                    line = "''''"
 
-                ' Ends at the end of the file and also at the first blank line, so rows after a
-                ' blank line are never loaded. Lines starting with an apostrophe are skipped here
-                ' and never reach PortDataReceived_T1.
-                While line <> ""
+                    ' Ends at the end of the file and also at the first blank line, so rows after a
+                    ' blank line are never loaded. Lines starting with an apostrophe are skipped here
+                    ' and never reach PortDataReceived_T1.
+                    While line <> ""
 
-                    ' Keeps the window repainting while long files load.
-                    Application.DoEvents()
-                    If Strings.Left(line, 1) <> "'" Then
+                        ' Keeps the window repainting while long files load.
+                        Application.DoEvents()
+                        If Strings.Left(line, 1) <> "'" Then
 
-                        TempBuffer = System.Text.Encoding.ASCII.GetBytes(line)
-                        PortDataReceived_T1()
+                            TempBuffer = System.Text.Encoding.ASCII.GetBytes(line)
+                            PortDataReceived_T1()
 
-                        line = reader.ReadLine
+                            line = reader.ReadLine
 
-                    Else
-                        line = reader.ReadLine
+                        Else
+                            line = reader.ReadLine
 
-                    End If
+                        End If
 
-                End While
+                    End While
 
-                reader.Close()
+                    reader.Close()
+                End Using
 
             End If
         Catch Ex As Exception

@@ -19,10 +19,10 @@ Public Class EngTabTests
                    form.TextBox_ENG_MMO.Text = "120"
                    form.TextBox_ENG_MAN.Text = "Test"
                    form.TextBox_ENG_NOTES.Text = "bench run" & vbCrLf & "burn.txt"
-                   Dim file = Path.Combine(Directory.GetCurrentDirectory(), "C15.eng")
+                   Dim file = Path.Combine(Directory.GetCurrentDirectory(), "C13.eng")
                    Ui.Answer("Save", file)
                    form.Button_Create_ENG.PerformClick()
-                   Assert.Equal({";bench run", ";burn.txt", "C15 29 124 P 0.051 0.12 Test", "0.1 10", "0.2 20", "0.3 30", "0.4 20", "0.5 10", "0.6 0", "0.7 0", ";"}, System.IO.File.ReadAllLines(file))
+                   Assert.Equal({";bench run", ";burn.txt", "C13 29 124 P 0.051 0.12 Test", "0.1 10", "0.2 20", "0.3 30", "0.4 20", "0.5 10", "0.6 0", "0.7 0", ";"}, System.IO.File.ReadAllLines(file))
                    Assert.Equal(AscW(";"c), System.IO.File.ReadAllBytes(file)(0))
                    System.IO.File.Delete(file)
                    form.TextBox_ENG_MGR.Text = ""

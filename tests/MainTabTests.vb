@@ -49,9 +49,10 @@ Public Class MainTabTests
         Ui.Run(Sub()
                    Dim form = Ui.OpenForm()
                    Plot(form, Ui.Data("burn.txt"))
-                   ' start row 2 (baseline 1 N), end row 8; impulse 0.5+1.5+2.5+2.5+1.5+0.5 N·s;
-                   ' mass (1 - 0.5) N / 9.80665 m/s² = 51 g; Isp 9 / 0.5
-                   Assert.Equal({"Fmax=30 N", "Tfmax=0.3 sec", "Favg=15 N", "Tburn=0.6 sec", "Isp=18 sec", "Ito=9 N/sec", "Mgr=51 gr", "CLASS C", "Low Power"}, Results(form))
+                   ' start row 2 (baseline 1 N), end row 8; Favg 90 N over the 7 samples;
+                   ' impulse 0.5+1.5+2.5+2.5+1.5+0.5 N·s; mass (1 - 0.5) N / 9.80665 m/s² = 51 g;
+                   ' Isp 9 / 0.5
+                   Assert.Equal({"Fmax=30 N", "Tfmax=0.3 sec", "Favg=12.86 N", "Tburn=0.6 sec", "Isp=18 sec", "Ito=9 N/sec", "Mgr=51 gr", "CLASS C", "Low Power"}, Results(form))
                    Assert.Equal("2", form.TextBox_Xmin.Text)
                    Assert.Equal("8", form.TextBox_Xmax.Text)
                    Assert.True(form.Chart1.ChartAreas("CHA").Visible)
@@ -71,7 +72,7 @@ Public Class MainTabTests
                    form.CheckBox_CHA.Checked = True
                    form.Button_Plot.PerformClick()
                    Assert.Equal({"3", "6"}, {form.TextBox_Xmin.Text, form.TextBox_Xmax.Text})
-                   Assert.Equal({"Fmax=30 N", "Tfmax=0 sec", "Favg=30 N", "Tburn=0.3 sec", "Isp=15 sec", "Ito=7.5 N/sec"}, Results(form).Take(6))
+                   Assert.Equal({"Fmax=30 N", "Tfmax=0 sec", "Favg=22.5 N", "Tburn=0.3 sec", "Isp=15 sec", "Ito=7.5 N/sec"}, Results(form).Take(6))
                End Sub)
     End Sub
 
@@ -84,7 +85,7 @@ Public Class MainTabTests
                    form.TextBox_Xmax.Text = "7"
                    form.CheckBox_CHA.Checked = True
                    form.Button_Plot.PerformClick()
-                   Assert.Equal({"Fmax=30 N", "Tfmax=0.2 sec", "Favg=22.5 N", "Tburn=0.4 sec"}, Results(form).Take(4))
+                   Assert.Equal({"Fmax=30 N", "Tfmax=0.2 sec", "Favg=18 N", "Tburn=0.4 sec"}, Results(form).Take(4))
                End Sub)
     End Sub
 
@@ -105,9 +106,11 @@ Public Class MainTabTests
                    Dim form = Ui.OpenForm()
                    OpenFile(form, Ui.Sample())
                    Dim rows = Ui.Rows(form.TextBox_Output)
+                   form.TextBox_Notes.Text = "first note" & vbCrLf & "last note"
                    Dim saved = Path.Combine(Directory.GetCurrentDirectory(), "saved.txt")
                    Ui.Answer("Save", saved)
                    form.Button_Save.PerformClick()
+                   Assert.Contains("'last note", File.ReadAllLines(saved))
                    Dim again = Ui.OpenForm()
                    OpenFile(again, saved)
                    Assert.Equal(rows, Ui.Rows(again.TextBox_Output))

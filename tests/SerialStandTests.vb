@@ -36,6 +36,11 @@ Public Class SerialStandTests
                 form.btnDisconnect.PerformClick()
                 Assert.True(form.btnConnect.Enabled)
                 Assert.False(form.btnDisconnect.Enabled)
+                form.cmbPort.Text = "/dev/no-such-port"
+                said = Ui.Answer("OK")
+                form.btnConnect.PerformClick()
+                Assert.Contains(said, Function(text) text.StartsWith("THE COM PORT COULD NOT BE OPENED"))
+                Assert.True(form.btnConnect.Enabled)
             End Sub)
     End Sub
 

@@ -49,9 +49,9 @@ Public Class TestTabTests
                    For n = 1 To 8
                        PlotTab(form, n)
                        Dim T = "_T" & n
-                       Assert.Equal({"Fmax=30 N", "Tfmax=0.3 sec", "Favg=15 N", "Tburn=0.6 sec", "Isp=18 sec", "Ito=9 N/sec", "Mgr=51 gr", "CLASS C", "Low Power"},
+                       Assert.Equal({"Fmax=30 N", "Tfmax=0.3 sec", "Favg=12.86 N", "Tburn=0.6 sec", "Isp=18 sec", "Ito=9 N/sec", "Mgr=51 gr", "CLASS C", "Low Power"},
                                     Texts(form, "Label_Fmax" & T, "Label_TFmax" & T, "Label_Favg" & T, "Label_Tburn" & T, "Label_Isp" & T, "Label_Ito" & T, "Label_Mgr" & T, "Label_CLASS" & T, "Label_M_LEVEL" & T))
-                       Assert.Equal({"Fmax=30 N", "Favg=15 N", "Ito=9 N/sec", "Isp=18 sec", "Tburn=0.6 sec", "Mgr=51 gr"},
+                       Assert.Equal({"Fmax=30 N", "Favg=12.86 N", "Ito=9 N/sec", "Isp=18 sec", "Tburn=0.6 sec", "Mgr=51 gr"},
                                     Texts(form, "Label_Fmax" & T & "_SUMMARY", "Label_Favg" & T & "_SUMMARY", "Label_Ito" & T & "_SUMMARY", "Label_Isp" & T & "_SUMMARY", "Label_Tburn" & T & "_SUMMARY", "Label_Mgr" & T & "_SUMMARY"))
                        Dim chart = Find(Of DataVisualization.Charting.Chart)(form, "Chart" & T)
                        Assert.True(chart.ChartAreas("ChartArea" & T).Visible)
@@ -123,7 +123,7 @@ Public Class TestTabTests
                        PlotTab(form, n)
                        Click(form, "Button_ENG_T" & n)
                        Assert.Same(form.TabPage12, form.TabControl1.SelectedTab)
-                       Assert.Equal("C15", form.TextBox_ENG_CODE.Text)
+                       Assert.Equal("C13", form.TextBox_ENG_CODE.Text)
                        Assert.Equal({"0.1 10", "0.2 20", "0.3 30", "0.4 20", "0.5 10", "0.6 0", "0.7 0"}, Ui.Rows(form.TextBox_ENG_DATA))
                        Assert.Equal(6, form.Chart_ENG.Series("ENG").Points.Count)
                    Next

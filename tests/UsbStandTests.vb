@@ -65,6 +65,8 @@ Public Class UsbStandTests
                    Ui.Pump(Function() form.Button_GLCD_THRUST_STAND.BackColor = Color.Green, 2000)
                    form.RadioButton_Real_Time.Checked = True
                    form.CheckBox_CHA.Checked = True
+                   ' a Ymin being typed ("-" before "-5") leaves the limit automatic
+                   form.TextBox_Ymin.Text = "-"
                    form.Button_Apply.PerformClick()
                    form.Button_Plot.PerformClick()
                    Dim expected = Ui.Converted(Ui.Sample())
