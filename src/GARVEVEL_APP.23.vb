@@ -149,9 +149,9 @@ Partial Public Class GARVEVEL_APP
         g.CopyFromScreen(Location.X, Location.Y, 0, 0, Size, CopyPixelOperation.SourceCopy)
         ' plot:
         imageToSave.Save(IO.Directory.GetCurrentDirectory & IO.Path.DirectorySeparatorChar & "GLCD_THRUST_STAND_T8_" & Date.Now.Year & "_" & Date.Now.Month & "_" & Date.Now.Day & "_" & Date.Now.Hour & "_" & Date.Now.Minute & "_" & Date.Now.Second & ".png", System.Drawing.Imaging.ImageFormat.Png)
-        ' Opens the folder the image was just saved to.
         g.Dispose()
         imageToSave.Dispose()
+        ' Opens the folder the image was just saved to.
         Process.Start("explorer.exe", IO.Directory.GetCurrentDirectory)
     End Sub
     Private Sub Button_OPEN_T8_Click(sender As System.Object, e As System.EventArgs) Handles Button_OPEN_T8.Click
