@@ -75,7 +75,7 @@ Partial Public Class GARVEVEL_APP
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Save.Click
+    Private Sub Button_Save_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Save.Click
         ' Every header line starts with an apostrophe, so Button_Open skips the whole header when
         ' the file is read back.
         SaveString = "'*****************************************************************************" & vbCrLf _

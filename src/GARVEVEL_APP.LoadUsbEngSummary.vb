@@ -25,7 +25,7 @@ Partial Public Class GARVEVEL_APP
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
 
     ' Prevent Multiple instances
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub GARVEVEL_APP_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Allow only one instance
         objMutex = New System.Threading.Mutex(False, "MyApplicationName")
@@ -285,7 +285,7 @@ Partial Public Class GARVEVEL_APP
 
 
     End Sub
-    Private Sub Form1_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub GARVEVEL_APP_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         Call DisconnectFromHID()
     End Sub
 

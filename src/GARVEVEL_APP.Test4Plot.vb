@@ -348,9 +348,7 @@ Partial Public Class GARVEVEL_APP
             End If
 
             If f_start_position = f_end_position Or f_start_position >= f_end_position Then
-                Dim X11 As MsgBoxResult
-                X11 = MsgBox("UNABLE TO DETECT START AND/OR END POSITION", MsgBoxStyle.Exclamation, "ERROR")
-                If X11 = MsgBoxResult.Ok Then
+                If MsgBox("UNABLE TO DETECT START AND/OR END POSITION", MsgBoxStyle.Exclamation, "ERROR") = MsgBoxResult.Ok Then
                     Exit Sub
                 End If
             End If
@@ -1015,9 +1013,7 @@ Partial Public Class GARVEVEL_APP
             End If
 
             If f_start_position = f_end_position Or f_start_position >= f_end_position Then
-                Dim X11 As MsgBoxResult
-                X11 = MsgBox("UNABLE TO DETECT START AND/OR END POSITION", MsgBoxStyle.Exclamation, "ERROR")
-                If X11 = MsgBoxResult.Ok Then
+                If MsgBox("UNABLE TO DETECT START AND/OR END POSITION", MsgBoxStyle.Exclamation, "ERROR") = MsgBoxResult.Ok Then
                     Exit Sub
                 End If
             End If
@@ -1389,9 +1385,7 @@ Partial Public Class GARVEVEL_APP
             End If
 
             If f_start_position = f_end_position Or f_start_position >= f_end_position Then
-                Dim X11 As MsgBoxResult
-                X11 = MsgBox("UNABLE TO DETECT START AND/OR END POSITION", MsgBoxStyle.Exclamation, "ERROR")
-                If X11 = MsgBoxResult.Ok Then
+                If MsgBox("UNABLE TO DETECT START AND/OR END POSITION", MsgBoxStyle.Exclamation, "ERROR") = MsgBoxResult.Ok Then
                     Exit Sub
                 End If
             End If
@@ -1597,9 +1591,7 @@ Partial Public Class GARVEVEL_APP
             End If
 
             If f_start_position = f_end_position Or f_start_position >= f_end_position Then
-                Dim X11 As MsgBoxResult
-                X11 = MsgBox("UNABLE TO DETECT START AND/OR END POSITION", MsgBoxStyle.Exclamation, "ERROR")
-                If X11 = MsgBoxResult.Ok Then
+                If MsgBox("UNABLE TO DETECT START AND/OR END POSITION", MsgBoxStyle.Exclamation, "ERROR") = MsgBoxResult.Ok Then
                     Exit Sub
                 End If
             End If

@@ -46,8 +46,8 @@ Partial Public Class GARVEVEL_APP
             For i As Integer = (f_start_position + 1) To f_end_position
                 x = (Double.Parse(dt_T6.Rows(i).Item(1)) - f_start_time)
                 y = (Double.Parse(dt_T6.Rows(i).Item(2)) - f_start_value)
-                x = CType(Math.Round(x, 3), Double)
-                y = CType(Math.Round(y, 3), Double)
+                x = Math.Round(x, 3)
+                y = Math.Round(y, 3)
                 temp_string = temp_string & x.ToString & " " & y.ToString & vbNewLine
                 Chart_ENG.Series("ENG").Points.AddXY(x, y)
                 Chart_ENG.Series("ENG").ToolTip = "#VALX : #VALY"
@@ -71,8 +71,8 @@ Partial Public Class GARVEVEL_APP
             For i As Integer = (f_start_position + 1) To f_end_position
                 x = (Double.Parse(dt_T6.Rows(i).Item(1)) - f_start_time)
                 y = (Double.Parse(dt_T6.Rows(i).Item(3)) - f_start_value)
-                x = CType(Math.Round(x, 3), Double)
-                y = CType(Math.Round(y, 3), Double)
+                x = Math.Round(x, 3)
+                y = Math.Round(y, 3)
                 temp_string = temp_string & x.ToString & " " & y.ToString & vbNewLine
                 Chart_ENG.Series("ENG").Points.AddXY(x, y)
                 Chart_ENG.Series("ENG").ToolTip = "#VALX : #VALY"
@@ -352,7 +352,7 @@ Partial Public Class GARVEVEL_APP
             Catch ex As Exception
             End Try
         Else
-            Chart_T7.ChartAreas("ChartArea_T7").AxisY.Minimum = CType(Math.Round(T7_y_min_abs, 2), Double)
+            Chart_T7.ChartAreas("ChartArea_T7").AxisY.Minimum = Math.Round(T7_y_min_abs, 2)
         End If
     End Sub
 
@@ -363,7 +363,7 @@ Partial Public Class GARVEVEL_APP
             Catch ex As Exception
             End Try
         Else
-            Chart_T7.ChartAreas("ChartArea_T7").AxisY.Maximum = CType(Math.Round(T7_y_max_abs, 2), Double)
+            Chart_T7.ChartAreas("ChartArea_T7").AxisY.Maximum = Math.Round(T7_y_max_abs, 2)
         End If
 
     End Sub
