@@ -1,7 +1,7 @@
 Partial Class GARVEVEL_APP
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents CheckBox_Y_MagorGrid As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_Y_MajorGrid As System.Windows.Forms.CheckBox
     Friend WithEvents Label_Ymin As System.Windows.Forms.Label
     Friend WithEvents Button_Reset As System.Windows.Forms.Button
     Friend WithEvents CheckBox_Y_MinorGrid As System.Windows.Forms.CheckBox

@@ -341,9 +341,9 @@ Partial Public Class GARVEVEL_APP
             TextBox_Ymax.Clear()
 
 
-            CheckBox_X_MagorGrid.Checked = False
+            CheckBox_X_MajorGrid.Checked = False
             CheckBox_X_MinorGrid.Checked = False
-            CheckBox_Y_MagorGrid.Checked = False
+            CheckBox_Y_MajorGrid.Checked = False
             CheckBox_Y_MinorGrid.Checked = False
 
             HideLabels()
@@ -395,8 +395,8 @@ Partial Public Class GARVEVEL_APP
     ''' Grid handlers listen to MouseClick, not CheckedChanged, so Reset unchecking these boxes
     ''' leaves the grids as they were until the user clicks.
     ''' </summary>
-    Private Sub CheckBox_X_MagorGrid_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CheckBox_X_MagorGrid.MouseClick
-        If CheckBox_X_MagorGrid.Checked = True Then
+    Private Sub CheckBox_X_MajorGrid_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CheckBox_X_MajorGrid.MouseClick
+        If CheckBox_X_MajorGrid.Checked = True Then
             Chart1.ChartAreas("CHA").AxisX.MajorGrid.Enabled = True
             Chart1.ChartAreas("CHB").AxisX.MajorGrid.Enabled = True
             Chart1.ChartAreas("CHC").AxisX.MajorGrid.Enabled = True
@@ -425,9 +425,9 @@ Partial Public Class GARVEVEL_APP
         End If
     End Sub
 
-    Private Sub CheckBox_Y_MagorGrid_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CheckBox_Y_MagorGrid.MouseClick
-        'CheckBox_Y_MagorGrid
-        If CheckBox_Y_MagorGrid.Checked = True Then
+    Private Sub CheckBox_Y_MajorGrid_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CheckBox_Y_MajorGrid.MouseClick
+        'CheckBox_Y_MajorGrid
+        If CheckBox_Y_MajorGrid.Checked = True Then
             Chart1.ChartAreas("CHA").AxisY.MajorGrid.Enabled = True
             Chart1.ChartAreas("CHB").AxisY.MajorGrid.Enabled = True
             Chart1.ChartAreas("CHC").AxisY.MajorGrid.Enabled = True

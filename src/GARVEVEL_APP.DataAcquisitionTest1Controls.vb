@@ -50,7 +50,7 @@ Partial Class GARVEVEL_APP
     Friend WithEvents TextBox_Xmin As System.Windows.Forms.TextBox
     Friend WithEvents Chart1 As System.Windows.Forms.DataVisualization.Charting.Chart
     Friend WithEvents cmbBaud As System.Windows.Forms.ComboBox
-    Friend WithEvents CheckBox_X_MagorGrid As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_X_MajorGrid As System.Windows.Forms.CheckBox
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Label_Ymax As System.Windows.Forms.Label
     Friend WithEvents cmbPort As System.Windows.Forms.ComboBox

@@ -144,9 +144,9 @@ Partial Class GARVEVEL_APP
         Me.TextBox_increments = New System.Windows.Forms.TextBox()
         Me.Label4 = New System.Windows.Forms.Label()
         Me.TextBox_steady_state = New System.Windows.Forms.TextBox()
-        Me.CheckBox_X_MagorGrid = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_X_MajorGrid = New System.Windows.Forms.CheckBox()
         Me.CheckBox_X_MinorGrid = New System.Windows.Forms.CheckBox()
-        Me.CheckBox_Y_MagorGrid = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_Y_MajorGrid = New System.Windows.Forms.CheckBox()
         Me.CheckBox_Y_MinorGrid = New System.Windows.Forms.CheckBox()
         Me.TextBox_Notes = New System.Windows.Forms.TextBox()
         Me.TextBox_Input = New System.Windows.Forms.TextBox()
@@ -191,10 +191,10 @@ Partial Class GARVEVEL_APP
         Me.TextBox_INCREMENTS_T1 = New System.Windows.Forms.TextBox()
         Me.Label5 = New System.Windows.Forms.Label()
         Me.TextBox_STEADY_STATE_T1 = New System.Windows.Forms.TextBox()
-        Me.CheckBox_X_Mg_T1 = New System.Windows.Forms.CheckBox()
-        Me.CheckBox_Xmg_T1 = New System.Windows.Forms.CheckBox()
-        Me.CheckBox_Y_Mg_T1 = New System.Windows.Forms.CheckBox()
-        Me.CheckBox_Ymg_T1 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_X_MajorGrid_T1 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_X_MinorGrid_T1 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_Y_MajorGrid_T1 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_Y_MinorGrid_T1 = New System.Windows.Forms.CheckBox()
         Me.Label16 = New System.Windows.Forms.Label()
         Me.TextBox_NOTES_T1 = New System.Windows.Forms.TextBox()
         Me.Label_Fmax_T1 = New System.Windows.Forms.Label()
@@ -239,10 +239,10 @@ Partial Class GARVEVEL_APP
         Me.TextBox_INCREMENTS_T2 = New System.Windows.Forms.TextBox()
         Me.Label19 = New System.Windows.Forms.Label()
         Me.TextBox_STEADY_STATE_T2 = New System.Windows.Forms.TextBox()
-        Me.CheckBox_X_Mg_T2 = New System.Windows.Forms.CheckBox()
-        Me.CheckBox_Xmg_T2 = New System.Windows.Forms.CheckBox()
-        Me.CheckBox_Y_Mg_T2 = New System.Windows.Forms.CheckBox()
-        Me.CheckBox_Ymg_T2 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_X_MajorGrid_T2 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_X_MinorGrid_T2 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_Y_MajorGrid_T2 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_Y_MinorGrid_T2 = New System.Windows.Forms.CheckBox()
         Me.Label30 = New System.Windows.Forms.Label()
         Me.TextBox_NOTES_T2 = New System.Windows.Forms.TextBox()
         Me.Label_Fmax_T2 = New System.Windows.Forms.Label()
@@ -287,10 +287,10 @@ Partial Class GARVEVEL_APP
         Me.TextBox_INCREMENTS_T3 = New System.Windows.Forms.TextBox()
         Me.Label33 = New System.Windows.Forms.Label()
         Me.TextBox_STEADY_STATE_T3 = New System.Windows.Forms.TextBox()
-        Me.CheckBox_X_Mg_T3 = New System.Windows.Forms.CheckBox()
-        Me.CheckBox_Xmg_T3 = New System.Windows.Forms.CheckBox()
-        Me.CheckBox_Y_Mg_T3 = New System.Windows.Forms.CheckBox()
-        Me.CheckBox_Ymg_T3 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_X_MajorGrid_T3 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_X_MinorGrid_T3 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_Y_MajorGrid_T3 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_Y_MinorGrid_T3 = New System.Windows.Forms.CheckBox()
         Me.Label44 = New System.Windows.Forms.Label()
         Me.TextBox_NOTES_T3 = New System.Windows.Forms.TextBox()
         Me.Label_Fmax_T3 = New System.Windows.Forms.Label()
@@ -335,10 +335,10 @@ Partial Class GARVEVEL_APP
         Me.TextBox_INCREMENTS_T4 = New System.Windows.Forms.TextBox()
         Me.Label_STEADY_STATE_T4 = New System.Windows.Forms.Label()
         Me.TextBox_STEADY_STATE_T4 = New System.Windows.Forms.TextBox()
-        Me.CheckBox_X_Mg_T4 = New System.Windows.Forms.CheckBox()
-        Me.CheckBox_Xmg_T4 = New System.Windows.Forms.CheckBox()
-        Me.CheckBox_Y_Mg_T4 = New System.Windows.Forms.CheckBox()
-        Me.CheckBox_Ymg_T4 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_X_MajorGrid_T4 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_X_MinorGrid_T4 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_Y_MajorGrid_T4 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_Y_MinorGrid_T4 = New System.Windows.Forms.CheckBox()
         Me.Label58 = New System.Windows.Forms.Label()
         Me.TextBox_NOTES_T4 = New System.Windows.Forms.TextBox()
         Me.Label_Fmax_T4 = New System.Windows.Forms.Label()
@@ -383,10 +383,10 @@ Partial Class GARVEVEL_APP
         Me.TextBox_INCREMENTS_T5 = New System.Windows.Forms.TextBox()
         Me.Label_STEADY_STATE_T5 = New System.Windows.Forms.Label()
         Me.TextBox_STEADY_STATE_T5 = New System.Windows.Forms.TextBox()
-        Me.CheckBox_X_Mg_T5 = New System.Windows.Forms.CheckBox()
-        Me.CheckBox_Xmg_T5 = New System.Windows.Forms.CheckBox()
-        Me.CheckBox_Y_Mg_T5 = New System.Windows.Forms.CheckBox()
-        Me.CheckBox_Ymg_T5 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_X_MajorGrid_T5 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_X_MinorGrid_T5 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_Y_MajorGrid_T5 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_Y_MinorGrid_T5 = New System.Windows.Forms.CheckBox()
         Me.Label_NOTES_T5 = New System.Windows.Forms.Label()
         Me.TextBox_NOTES_T5 = New System.Windows.Forms.TextBox()
         Me.Label_Fmax_T5 = New System.Windows.Forms.Label()
@@ -431,10 +431,10 @@ Partial Class GARVEVEL_APP
         Me.TextBox_INCREMENTS_T6 = New System.Windows.Forms.TextBox()
         Me.Label75 = New System.Windows.Forms.Label()
         Me.TextBox_STEADY_STATE_T6 = New System.Windows.Forms.TextBox()
-        Me.CheckBox_X_Mg_T6 = New System.Windows.Forms.CheckBox()
-        Me.CheckBox_Xmg_T6 = New System.Windows.Forms.CheckBox()
-        Me.CheckBox_Y_Mg_T6 = New System.Windows.Forms.CheckBox()
-        Me.CheckBox_Ymg_T6 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_X_MajorGrid_T6 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_X_MinorGrid_T6 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_Y_MajorGrid_T6 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_Y_MinorGrid_T6 = New System.Windows.Forms.CheckBox()
         Me.Label_NOTES_T6 = New System.Windows.Forms.Label()
         Me.TextBox_NOTES_T6 = New System.Windows.Forms.TextBox()
         Me.Label_Fmax_T6 = New System.Windows.Forms.Label()
@@ -479,10 +479,10 @@ Partial Class GARVEVEL_APP
         Me.TextBox_INCREMENTS_T7 = New System.Windows.Forms.TextBox()
         Me.Label89 = New System.Windows.Forms.Label()
         Me.TextBox_STEADY_STATE_T7 = New System.Windows.Forms.TextBox()
-        Me.CheckBox_X_Mg_T7 = New System.Windows.Forms.CheckBox()
-        Me.CheckBox_Xmg_T7 = New System.Windows.Forms.CheckBox()
-        Me.CheckBox_Y_Mg_T7 = New System.Windows.Forms.CheckBox()
-        Me.CheckBox_Ymg_T7 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_X_MajorGrid_T7 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_X_MinorGrid_T7 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_Y_MajorGrid_T7 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_Y_MinorGrid_T7 = New System.Windows.Forms.CheckBox()
         Me.Label100 = New System.Windows.Forms.Label()
         Me.TextBox_NOTES_T7 = New System.Windows.Forms.TextBox()
         Me.Label_Fmax_T7 = New System.Windows.Forms.Label()
@@ -527,10 +527,10 @@ Partial Class GARVEVEL_APP
         Me.TextBox_INCREMENTS_T8 = New System.Windows.Forms.TextBox()
         Me.Label103 = New System.Windows.Forms.Label()
         Me.TextBox_STEADY_STATE_T8 = New System.Windows.Forms.TextBox()
-        Me.CheckBox_X_Mg_T8 = New System.Windows.Forms.CheckBox()
-        Me.CheckBox_Xmg_T8 = New System.Windows.Forms.CheckBox()
-        Me.CheckBox_Y_Mg_T8 = New System.Windows.Forms.CheckBox()
-        Me.CheckBox_Ymg_T8 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_X_MajorGrid_T8 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_X_MinorGrid_T8 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_Y_MajorGrid_T8 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_Y_MinorGrid_T8 = New System.Windows.Forms.CheckBox()
         Me.Label114 = New System.Windows.Forms.Label()
         Me.TextBox_NOTES_T8 = New System.Windows.Forms.TextBox()
         Me.Label_Fmax_T8 = New System.Windows.Forms.Label()
@@ -709,9 +709,9 @@ Partial Class GARVEVEL_APP
         Me.TabPage1.Controls.Add(Me.TextBox_increments)
         Me.TabPage1.Controls.Add(Me.Label4)
         Me.TabPage1.Controls.Add(Me.TextBox_steady_state)
-        Me.TabPage1.Controls.Add(Me.CheckBox_X_MagorGrid)
+        Me.TabPage1.Controls.Add(Me.CheckBox_X_MajorGrid)
         Me.TabPage1.Controls.Add(Me.CheckBox_X_MinorGrid)
-        Me.TabPage1.Controls.Add(Me.CheckBox_Y_MagorGrid)
+        Me.TabPage1.Controls.Add(Me.CheckBox_Y_MajorGrid)
         Me.TabPage1.Controls.Add(Me.CheckBox_Y_MinorGrid)
         Me.TabPage1.Controls.Add(Me.TextBox_Notes)
         Me.TabPage1.Controls.Add(Me.TextBox_Input)
@@ -762,10 +762,10 @@ Partial Class GARVEVEL_APP
         Me.TabPage3.Controls.Add(Me.TextBox_INCREMENTS_T1)
         Me.TabPage3.Controls.Add(Me.Label5)
         Me.TabPage3.Controls.Add(Me.TextBox_STEADY_STATE_T1)
-        Me.TabPage3.Controls.Add(Me.CheckBox_X_Mg_T1)
-        Me.TabPage3.Controls.Add(Me.CheckBox_Xmg_T1)
-        Me.TabPage3.Controls.Add(Me.CheckBox_Y_Mg_T1)
-        Me.TabPage3.Controls.Add(Me.CheckBox_Ymg_T1)
+        Me.TabPage3.Controls.Add(Me.CheckBox_X_MajorGrid_T1)
+        Me.TabPage3.Controls.Add(Me.CheckBox_X_MinorGrid_T1)
+        Me.TabPage3.Controls.Add(Me.CheckBox_Y_MajorGrid_T1)
+        Me.TabPage3.Controls.Add(Me.CheckBox_Y_MinorGrid_T1)
         Me.TabPage3.Controls.Add(Me.Label16)
         Me.TabPage3.Controls.Add(Me.TextBox_NOTES_T1)
         Me.TabPage3.Controls.Add(Me.Label_Fmax_T1)
@@ -816,10 +816,10 @@ Partial Class GARVEVEL_APP
         Me.TabPage4.Controls.Add(Me.TextBox_INCREMENTS_T2)
         Me.TabPage4.Controls.Add(Me.Label19)
         Me.TabPage4.Controls.Add(Me.TextBox_STEADY_STATE_T2)
-        Me.TabPage4.Controls.Add(Me.CheckBox_X_Mg_T2)
-        Me.TabPage4.Controls.Add(Me.CheckBox_Xmg_T2)
-        Me.TabPage4.Controls.Add(Me.CheckBox_Y_Mg_T2)
-        Me.TabPage4.Controls.Add(Me.CheckBox_Ymg_T2)
+        Me.TabPage4.Controls.Add(Me.CheckBox_X_MajorGrid_T2)
+        Me.TabPage4.Controls.Add(Me.CheckBox_X_MinorGrid_T2)
+        Me.TabPage4.Controls.Add(Me.CheckBox_Y_MajorGrid_T2)
+        Me.TabPage4.Controls.Add(Me.CheckBox_Y_MinorGrid_T2)
         Me.TabPage4.Controls.Add(Me.Label30)
         Me.TabPage4.Controls.Add(Me.TextBox_NOTES_T2)
         Me.TabPage4.Controls.Add(Me.Label_Fmax_T2)
@@ -870,10 +870,10 @@ Partial Class GARVEVEL_APP
         Me.TabPage5.Controls.Add(Me.TextBox_INCREMENTS_T3)
         Me.TabPage5.Controls.Add(Me.Label33)
         Me.TabPage5.Controls.Add(Me.TextBox_STEADY_STATE_T3)
-        Me.TabPage5.Controls.Add(Me.CheckBox_X_Mg_T3)
-        Me.TabPage5.Controls.Add(Me.CheckBox_Xmg_T3)
-        Me.TabPage5.Controls.Add(Me.CheckBox_Y_Mg_T3)
-        Me.TabPage5.Controls.Add(Me.CheckBox_Ymg_T3)
+        Me.TabPage5.Controls.Add(Me.CheckBox_X_MajorGrid_T3)
+        Me.TabPage5.Controls.Add(Me.CheckBox_X_MinorGrid_T3)
+        Me.TabPage5.Controls.Add(Me.CheckBox_Y_MajorGrid_T3)
+        Me.TabPage5.Controls.Add(Me.CheckBox_Y_MinorGrid_T3)
         Me.TabPage5.Controls.Add(Me.Label44)
         Me.TabPage5.Controls.Add(Me.TextBox_NOTES_T3)
         Me.TabPage5.Controls.Add(Me.Label_Fmax_T3)
@@ -924,10 +924,10 @@ Partial Class GARVEVEL_APP
         Me.TabPage6.Controls.Add(Me.TextBox_INCREMENTS_T4)
         Me.TabPage6.Controls.Add(Me.Label_STEADY_STATE_T4)
         Me.TabPage6.Controls.Add(Me.TextBox_STEADY_STATE_T4)
-        Me.TabPage6.Controls.Add(Me.CheckBox_X_Mg_T4)
-        Me.TabPage6.Controls.Add(Me.CheckBox_Xmg_T4)
-        Me.TabPage6.Controls.Add(Me.CheckBox_Y_Mg_T4)
-        Me.TabPage6.Controls.Add(Me.CheckBox_Ymg_T4)
+        Me.TabPage6.Controls.Add(Me.CheckBox_X_MajorGrid_T4)
+        Me.TabPage6.Controls.Add(Me.CheckBox_X_MinorGrid_T4)
+        Me.TabPage6.Controls.Add(Me.CheckBox_Y_MajorGrid_T4)
+        Me.TabPage6.Controls.Add(Me.CheckBox_Y_MinorGrid_T4)
         Me.TabPage6.Controls.Add(Me.Label58)
         Me.TabPage6.Controls.Add(Me.TextBox_NOTES_T4)
         Me.TabPage6.Controls.Add(Me.Label_Fmax_T4)
@@ -978,10 +978,10 @@ Partial Class GARVEVEL_APP
         Me.TabPage7.Controls.Add(Me.TextBox_INCREMENTS_T5)
         Me.TabPage7.Controls.Add(Me.Label_STEADY_STATE_T5)
         Me.TabPage7.Controls.Add(Me.TextBox_STEADY_STATE_T5)
-        Me.TabPage7.Controls.Add(Me.CheckBox_X_Mg_T5)
-        Me.TabPage7.Controls.Add(Me.CheckBox_Xmg_T5)
-        Me.TabPage7.Controls.Add(Me.CheckBox_Y_Mg_T5)
-        Me.TabPage7.Controls.Add(Me.CheckBox_Ymg_T5)
+        Me.TabPage7.Controls.Add(Me.CheckBox_X_MajorGrid_T5)
+        Me.TabPage7.Controls.Add(Me.CheckBox_X_MinorGrid_T5)
+        Me.TabPage7.Controls.Add(Me.CheckBox_Y_MajorGrid_T5)
+        Me.TabPage7.Controls.Add(Me.CheckBox_Y_MinorGrid_T5)
         Me.TabPage7.Controls.Add(Me.Label_NOTES_T5)
         Me.TabPage7.Controls.Add(Me.TextBox_NOTES_T5)
         Me.TabPage7.Controls.Add(Me.Label_Fmax_T5)
@@ -1032,10 +1032,10 @@ Partial Class GARVEVEL_APP
         Me.TabPage8.Controls.Add(Me.TextBox_INCREMENTS_T6)
         Me.TabPage8.Controls.Add(Me.Label75)
         Me.TabPage8.Controls.Add(Me.TextBox_STEADY_STATE_T6)
-        Me.TabPage8.Controls.Add(Me.CheckBox_X_Mg_T6)
-        Me.TabPage8.Controls.Add(Me.CheckBox_Xmg_T6)
-        Me.TabPage8.Controls.Add(Me.CheckBox_Y_Mg_T6)
-        Me.TabPage8.Controls.Add(Me.CheckBox_Ymg_T6)
+        Me.TabPage8.Controls.Add(Me.CheckBox_X_MajorGrid_T6)
+        Me.TabPage8.Controls.Add(Me.CheckBox_X_MinorGrid_T6)
+        Me.TabPage8.Controls.Add(Me.CheckBox_Y_MajorGrid_T6)
+        Me.TabPage8.Controls.Add(Me.CheckBox_Y_MinorGrid_T6)
         Me.TabPage8.Controls.Add(Me.Label_NOTES_T6)
         Me.TabPage8.Controls.Add(Me.TextBox_NOTES_T6)
         Me.TabPage8.Controls.Add(Me.Label_Fmax_T6)
@@ -1086,10 +1086,10 @@ Partial Class GARVEVEL_APP
         Me.TabPage9.Controls.Add(Me.TextBox_INCREMENTS_T7)
         Me.TabPage9.Controls.Add(Me.Label89)
         Me.TabPage9.Controls.Add(Me.TextBox_STEADY_STATE_T7)
-        Me.TabPage9.Controls.Add(Me.CheckBox_X_Mg_T7)
-        Me.TabPage9.Controls.Add(Me.CheckBox_Xmg_T7)
-        Me.TabPage9.Controls.Add(Me.CheckBox_Y_Mg_T7)
-        Me.TabPage9.Controls.Add(Me.CheckBox_Ymg_T7)
+        Me.TabPage9.Controls.Add(Me.CheckBox_X_MajorGrid_T7)
+        Me.TabPage9.Controls.Add(Me.CheckBox_X_MinorGrid_T7)
+        Me.TabPage9.Controls.Add(Me.CheckBox_Y_MajorGrid_T7)
+        Me.TabPage9.Controls.Add(Me.CheckBox_Y_MinorGrid_T7)
         Me.TabPage9.Controls.Add(Me.Label100)
         Me.TabPage9.Controls.Add(Me.TextBox_NOTES_T7)
         Me.TabPage9.Controls.Add(Me.Label_Fmax_T7)
@@ -1140,10 +1140,10 @@ Partial Class GARVEVEL_APP
         Me.TabPage10.Controls.Add(Me.TextBox_INCREMENTS_T8)
         Me.TabPage10.Controls.Add(Me.Label103)
         Me.TabPage10.Controls.Add(Me.TextBox_STEADY_STATE_T8)
-        Me.TabPage10.Controls.Add(Me.CheckBox_X_Mg_T8)
-        Me.TabPage10.Controls.Add(Me.CheckBox_Xmg_T8)
-        Me.TabPage10.Controls.Add(Me.CheckBox_Y_Mg_T8)
-        Me.TabPage10.Controls.Add(Me.CheckBox_Ymg_T8)
+        Me.TabPage10.Controls.Add(Me.CheckBox_X_MajorGrid_T8)
+        Me.TabPage10.Controls.Add(Me.CheckBox_X_MinorGrid_T8)
+        Me.TabPage10.Controls.Add(Me.CheckBox_Y_MajorGrid_T8)
+        Me.TabPage10.Controls.Add(Me.CheckBox_Y_MinorGrid_T8)
         Me.TabPage10.Controls.Add(Me.Label114)
         Me.TabPage10.Controls.Add(Me.TextBox_NOTES_T8)
         Me.TabPage10.Controls.Add(Me.Label_Fmax_T8)
@@ -1584,12 +1584,12 @@ Partial Class GARVEVEL_APP
         Me.TextBox_steady_state.Size = New System.Drawing.Size(50, 20)
         Me.TextBox_steady_state.Text = "0.25"
         '
-        'CheckBox_X_MagorGrid
+        'CheckBox_X_MajorGrid
         '
-        Me.CheckBox_X_MagorGrid.Location = New System.Drawing.Point(6, 432)
-        Me.CheckBox_X_MagorGrid.Name = "CheckBox_X_MagorGrid"
-        Me.CheckBox_X_MagorGrid.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_X_MagorGrid.Text = "X MAJ"
+        Me.CheckBox_X_MajorGrid.Location = New System.Drawing.Point(6, 432)
+        Me.CheckBox_X_MajorGrid.Name = "CheckBox_X_MajorGrid"
+        Me.CheckBox_X_MajorGrid.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_X_MajorGrid.Text = "X MAJ"
         '
         'CheckBox_X_MinorGrid
         '
@@ -1598,12 +1598,12 @@ Partial Class GARVEVEL_APP
         Me.CheckBox_X_MinorGrid.Size = New System.Drawing.Size(70, 20)
         Me.CheckBox_X_MinorGrid.Text = "X MIN"
         '
-        'CheckBox_Y_MagorGrid
+        'CheckBox_Y_MajorGrid
         '
-        Me.CheckBox_Y_MagorGrid.Location = New System.Drawing.Point(154, 432)
-        Me.CheckBox_Y_MagorGrid.Name = "CheckBox_Y_MagorGrid"
-        Me.CheckBox_Y_MagorGrid.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_Y_MagorGrid.Text = "Y MAJ"
+        Me.CheckBox_Y_MajorGrid.Location = New System.Drawing.Point(154, 432)
+        Me.CheckBox_Y_MajorGrid.Name = "CheckBox_Y_MajorGrid"
+        Me.CheckBox_Y_MajorGrid.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_Y_MajorGrid.Text = "Y MAJ"
         '
         'CheckBox_Y_MinorGrid
         '
@@ -1983,33 +1983,33 @@ Partial Class GARVEVEL_APP
         Me.TextBox_STEADY_STATE_T1.Size = New System.Drawing.Size(50, 20)
         Me.TextBox_STEADY_STATE_T1.Text = "0.25"
         '
-        'CheckBox_X_Mg_T1
+        'CheckBox_X_MajorGrid_T1
         '
-        Me.CheckBox_X_Mg_T1.Location = New System.Drawing.Point(6, 262)
-        Me.CheckBox_X_Mg_T1.Name = "CheckBox_X_Mg_T1"
-        Me.CheckBox_X_Mg_T1.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_X_Mg_T1.Text = "X MAJ"
+        Me.CheckBox_X_MajorGrid_T1.Location = New System.Drawing.Point(6, 262)
+        Me.CheckBox_X_MajorGrid_T1.Name = "CheckBox_X_MajorGrid_T1"
+        Me.CheckBox_X_MajorGrid_T1.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_X_MajorGrid_T1.Text = "X MAJ"
         '
-        'CheckBox_Xmg_T1
+        'CheckBox_X_MinorGrid_T1
         '
-        Me.CheckBox_Xmg_T1.Location = New System.Drawing.Point(80, 262)
-        Me.CheckBox_Xmg_T1.Name = "CheckBox_Xmg_T1"
-        Me.CheckBox_Xmg_T1.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_Xmg_T1.Text = "X MIN"
+        Me.CheckBox_X_MinorGrid_T1.Location = New System.Drawing.Point(80, 262)
+        Me.CheckBox_X_MinorGrid_T1.Name = "CheckBox_X_MinorGrid_T1"
+        Me.CheckBox_X_MinorGrid_T1.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_X_MinorGrid_T1.Text = "X MIN"
         '
-        'CheckBox_Y_Mg_T1
+        'CheckBox_Y_MajorGrid_T1
         '
-        Me.CheckBox_Y_Mg_T1.Location = New System.Drawing.Point(154, 262)
-        Me.CheckBox_Y_Mg_T1.Name = "CheckBox_Y_Mg_T1"
-        Me.CheckBox_Y_Mg_T1.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_Y_Mg_T1.Text = "Y MAJ"
+        Me.CheckBox_Y_MajorGrid_T1.Location = New System.Drawing.Point(154, 262)
+        Me.CheckBox_Y_MajorGrid_T1.Name = "CheckBox_Y_MajorGrid_T1"
+        Me.CheckBox_Y_MajorGrid_T1.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_Y_MajorGrid_T1.Text = "Y MAJ"
         '
-        'CheckBox_Ymg_T1
+        'CheckBox_Y_MinorGrid_T1
         '
-        Me.CheckBox_Ymg_T1.Location = New System.Drawing.Point(228, 262)
-        Me.CheckBox_Ymg_T1.Name = "CheckBox_Ymg_T1"
-        Me.CheckBox_Ymg_T1.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_Ymg_T1.Text = "Y MIN"
+        Me.CheckBox_Y_MinorGrid_T1.Location = New System.Drawing.Point(228, 262)
+        Me.CheckBox_Y_MinorGrid_T1.Name = "CheckBox_Y_MinorGrid_T1"
+        Me.CheckBox_Y_MinorGrid_T1.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_Y_MinorGrid_T1.Text = "Y MIN"
         '
         'Label16
         '
@@ -2357,33 +2357,33 @@ Partial Class GARVEVEL_APP
         Me.TextBox_STEADY_STATE_T2.Size = New System.Drawing.Size(50, 20)
         Me.TextBox_STEADY_STATE_T2.Text = "0.25"
         '
-        'CheckBox_X_Mg_T2
+        'CheckBox_X_MajorGrid_T2
         '
-        Me.CheckBox_X_Mg_T2.Location = New System.Drawing.Point(6, 262)
-        Me.CheckBox_X_Mg_T2.Name = "CheckBox_X_Mg_T2"
-        Me.CheckBox_X_Mg_T2.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_X_Mg_T2.Text = "X MAJ"
+        Me.CheckBox_X_MajorGrid_T2.Location = New System.Drawing.Point(6, 262)
+        Me.CheckBox_X_MajorGrid_T2.Name = "CheckBox_X_MajorGrid_T2"
+        Me.CheckBox_X_MajorGrid_T2.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_X_MajorGrid_T2.Text = "X MAJ"
         '
-        'CheckBox_Xmg_T2
+        'CheckBox_X_MinorGrid_T2
         '
-        Me.CheckBox_Xmg_T2.Location = New System.Drawing.Point(80, 262)
-        Me.CheckBox_Xmg_T2.Name = "CheckBox_Xmg_T2"
-        Me.CheckBox_Xmg_T2.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_Xmg_T2.Text = "X MIN"
+        Me.CheckBox_X_MinorGrid_T2.Location = New System.Drawing.Point(80, 262)
+        Me.CheckBox_X_MinorGrid_T2.Name = "CheckBox_X_MinorGrid_T2"
+        Me.CheckBox_X_MinorGrid_T2.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_X_MinorGrid_T2.Text = "X MIN"
         '
-        'CheckBox_Y_Mg_T2
+        'CheckBox_Y_MajorGrid_T2
         '
-        Me.CheckBox_Y_Mg_T2.Location = New System.Drawing.Point(154, 262)
-        Me.CheckBox_Y_Mg_T2.Name = "CheckBox_Y_Mg_T2"
-        Me.CheckBox_Y_Mg_T2.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_Y_Mg_T2.Text = "Y MAJ"
+        Me.CheckBox_Y_MajorGrid_T2.Location = New System.Drawing.Point(154, 262)
+        Me.CheckBox_Y_MajorGrid_T2.Name = "CheckBox_Y_MajorGrid_T2"
+        Me.CheckBox_Y_MajorGrid_T2.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_Y_MajorGrid_T2.Text = "Y MAJ"
         '
-        'CheckBox_Ymg_T2
+        'CheckBox_Y_MinorGrid_T2
         '
-        Me.CheckBox_Ymg_T2.Location = New System.Drawing.Point(228, 262)
-        Me.CheckBox_Ymg_T2.Name = "CheckBox_Ymg_T2"
-        Me.CheckBox_Ymg_T2.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_Ymg_T2.Text = "Y MIN"
+        Me.CheckBox_Y_MinorGrid_T2.Location = New System.Drawing.Point(228, 262)
+        Me.CheckBox_Y_MinorGrid_T2.Name = "CheckBox_Y_MinorGrid_T2"
+        Me.CheckBox_Y_MinorGrid_T2.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_Y_MinorGrid_T2.Text = "Y MIN"
         '
         'Label30
         '
@@ -2731,33 +2731,33 @@ Partial Class GARVEVEL_APP
         Me.TextBox_STEADY_STATE_T3.Size = New System.Drawing.Size(50, 20)
         Me.TextBox_STEADY_STATE_T3.Text = "0.25"
         '
-        'CheckBox_X_Mg_T3
+        'CheckBox_X_MajorGrid_T3
         '
-        Me.CheckBox_X_Mg_T3.Location = New System.Drawing.Point(6, 262)
-        Me.CheckBox_X_Mg_T3.Name = "CheckBox_X_Mg_T3"
-        Me.CheckBox_X_Mg_T3.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_X_Mg_T3.Text = "X MAJ"
+        Me.CheckBox_X_MajorGrid_T3.Location = New System.Drawing.Point(6, 262)
+        Me.CheckBox_X_MajorGrid_T3.Name = "CheckBox_X_MajorGrid_T3"
+        Me.CheckBox_X_MajorGrid_T3.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_X_MajorGrid_T3.Text = "X MAJ"
         '
-        'CheckBox_Xmg_T3
+        'CheckBox_X_MinorGrid_T3
         '
-        Me.CheckBox_Xmg_T3.Location = New System.Drawing.Point(80, 262)
-        Me.CheckBox_Xmg_T3.Name = "CheckBox_Xmg_T3"
-        Me.CheckBox_Xmg_T3.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_Xmg_T3.Text = "X MIN"
+        Me.CheckBox_X_MinorGrid_T3.Location = New System.Drawing.Point(80, 262)
+        Me.CheckBox_X_MinorGrid_T3.Name = "CheckBox_X_MinorGrid_T3"
+        Me.CheckBox_X_MinorGrid_T3.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_X_MinorGrid_T3.Text = "X MIN"
         '
-        'CheckBox_Y_Mg_T3
+        'CheckBox_Y_MajorGrid_T3
         '
-        Me.CheckBox_Y_Mg_T3.Location = New System.Drawing.Point(154, 262)
-        Me.CheckBox_Y_Mg_T3.Name = "CheckBox_Y_Mg_T3"
-        Me.CheckBox_Y_Mg_T3.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_Y_Mg_T3.Text = "Y MAJ"
+        Me.CheckBox_Y_MajorGrid_T3.Location = New System.Drawing.Point(154, 262)
+        Me.CheckBox_Y_MajorGrid_T3.Name = "CheckBox_Y_MajorGrid_T3"
+        Me.CheckBox_Y_MajorGrid_T3.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_Y_MajorGrid_T3.Text = "Y MAJ"
         '
-        'CheckBox_Ymg_T3
+        'CheckBox_Y_MinorGrid_T3
         '
-        Me.CheckBox_Ymg_T3.Location = New System.Drawing.Point(228, 262)
-        Me.CheckBox_Ymg_T3.Name = "CheckBox_Ymg_T3"
-        Me.CheckBox_Ymg_T3.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_Ymg_T3.Text = "Y MIN"
+        Me.CheckBox_Y_MinorGrid_T3.Location = New System.Drawing.Point(228, 262)
+        Me.CheckBox_Y_MinorGrid_T3.Name = "CheckBox_Y_MinorGrid_T3"
+        Me.CheckBox_Y_MinorGrid_T3.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_Y_MinorGrid_T3.Text = "Y MIN"
         '
         'Label44
         '
@@ -3105,33 +3105,33 @@ Partial Class GARVEVEL_APP
         Me.TextBox_STEADY_STATE_T4.Size = New System.Drawing.Size(50, 20)
         Me.TextBox_STEADY_STATE_T4.Text = "0.25"
         '
-        'CheckBox_X_Mg_T4
+        'CheckBox_X_MajorGrid_T4
         '
-        Me.CheckBox_X_Mg_T4.Location = New System.Drawing.Point(6, 262)
-        Me.CheckBox_X_Mg_T4.Name = "CheckBox_X_Mg_T4"
-        Me.CheckBox_X_Mg_T4.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_X_Mg_T4.Text = "X MAJ"
+        Me.CheckBox_X_MajorGrid_T4.Location = New System.Drawing.Point(6, 262)
+        Me.CheckBox_X_MajorGrid_T4.Name = "CheckBox_X_MajorGrid_T4"
+        Me.CheckBox_X_MajorGrid_T4.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_X_MajorGrid_T4.Text = "X MAJ"
         '
-        'CheckBox_Xmg_T4
+        'CheckBox_X_MinorGrid_T4
         '
-        Me.CheckBox_Xmg_T4.Location = New System.Drawing.Point(80, 262)
-        Me.CheckBox_Xmg_T4.Name = "CheckBox_Xmg_T4"
-        Me.CheckBox_Xmg_T4.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_Xmg_T4.Text = "X MIN"
+        Me.CheckBox_X_MinorGrid_T4.Location = New System.Drawing.Point(80, 262)
+        Me.CheckBox_X_MinorGrid_T4.Name = "CheckBox_X_MinorGrid_T4"
+        Me.CheckBox_X_MinorGrid_T4.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_X_MinorGrid_T4.Text = "X MIN"
         '
-        'CheckBox_Y_Mg_T4
+        'CheckBox_Y_MajorGrid_T4
         '
-        Me.CheckBox_Y_Mg_T4.Location = New System.Drawing.Point(154, 262)
-        Me.CheckBox_Y_Mg_T4.Name = "CheckBox_Y_Mg_T4"
-        Me.CheckBox_Y_Mg_T4.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_Y_Mg_T4.Text = "Y MAJ"
+        Me.CheckBox_Y_MajorGrid_T4.Location = New System.Drawing.Point(154, 262)
+        Me.CheckBox_Y_MajorGrid_T4.Name = "CheckBox_Y_MajorGrid_T4"
+        Me.CheckBox_Y_MajorGrid_T4.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_Y_MajorGrid_T4.Text = "Y MAJ"
         '
-        'CheckBox_Ymg_T4
+        'CheckBox_Y_MinorGrid_T4
         '
-        Me.CheckBox_Ymg_T4.Location = New System.Drawing.Point(228, 262)
-        Me.CheckBox_Ymg_T4.Name = "CheckBox_Ymg_T4"
-        Me.CheckBox_Ymg_T4.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_Ymg_T4.Text = "Y MIN"
+        Me.CheckBox_Y_MinorGrid_T4.Location = New System.Drawing.Point(228, 262)
+        Me.CheckBox_Y_MinorGrid_T4.Name = "CheckBox_Y_MinorGrid_T4"
+        Me.CheckBox_Y_MinorGrid_T4.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_Y_MinorGrid_T4.Text = "Y MIN"
         '
         'Label58
         '
@@ -3479,33 +3479,33 @@ Partial Class GARVEVEL_APP
         Me.TextBox_STEADY_STATE_T5.Size = New System.Drawing.Size(50, 20)
         Me.TextBox_STEADY_STATE_T5.Text = "0.25"
         '
-        'CheckBox_X_Mg_T5
+        'CheckBox_X_MajorGrid_T5
         '
-        Me.CheckBox_X_Mg_T5.Location = New System.Drawing.Point(6, 262)
-        Me.CheckBox_X_Mg_T5.Name = "CheckBox_X_Mg_T5"
-        Me.CheckBox_X_Mg_T5.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_X_Mg_T5.Text = "X MAJ"
+        Me.CheckBox_X_MajorGrid_T5.Location = New System.Drawing.Point(6, 262)
+        Me.CheckBox_X_MajorGrid_T5.Name = "CheckBox_X_MajorGrid_T5"
+        Me.CheckBox_X_MajorGrid_T5.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_X_MajorGrid_T5.Text = "X MAJ"
         '
-        'CheckBox_Xmg_T5
+        'CheckBox_X_MinorGrid_T5
         '
-        Me.CheckBox_Xmg_T5.Location = New System.Drawing.Point(80, 262)
-        Me.CheckBox_Xmg_T5.Name = "CheckBox_Xmg_T5"
-        Me.CheckBox_Xmg_T5.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_Xmg_T5.Text = "X MIN"
+        Me.CheckBox_X_MinorGrid_T5.Location = New System.Drawing.Point(80, 262)
+        Me.CheckBox_X_MinorGrid_T5.Name = "CheckBox_X_MinorGrid_T5"
+        Me.CheckBox_X_MinorGrid_T5.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_X_MinorGrid_T5.Text = "X MIN"
         '
-        'CheckBox_Y_Mg_T5
+        'CheckBox_Y_MajorGrid_T5
         '
-        Me.CheckBox_Y_Mg_T5.Location = New System.Drawing.Point(154, 262)
-        Me.CheckBox_Y_Mg_T5.Name = "CheckBox_Y_Mg_T5"
-        Me.CheckBox_Y_Mg_T5.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_Y_Mg_T5.Text = "Y MAJ"
+        Me.CheckBox_Y_MajorGrid_T5.Location = New System.Drawing.Point(154, 262)
+        Me.CheckBox_Y_MajorGrid_T5.Name = "CheckBox_Y_MajorGrid_T5"
+        Me.CheckBox_Y_MajorGrid_T5.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_Y_MajorGrid_T5.Text = "Y MAJ"
         '
-        'CheckBox_Ymg_T5
+        'CheckBox_Y_MinorGrid_T5
         '
-        Me.CheckBox_Ymg_T5.Location = New System.Drawing.Point(228, 262)
-        Me.CheckBox_Ymg_T5.Name = "CheckBox_Ymg_T5"
-        Me.CheckBox_Ymg_T5.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_Ymg_T5.Text = "Y MIN"
+        Me.CheckBox_Y_MinorGrid_T5.Location = New System.Drawing.Point(228, 262)
+        Me.CheckBox_Y_MinorGrid_T5.Name = "CheckBox_Y_MinorGrid_T5"
+        Me.CheckBox_Y_MinorGrid_T5.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_Y_MinorGrid_T5.Text = "Y MIN"
         '
         'Label_NOTES_T5
         '
@@ -3853,33 +3853,33 @@ Partial Class GARVEVEL_APP
         Me.TextBox_STEADY_STATE_T6.Size = New System.Drawing.Size(50, 20)
         Me.TextBox_STEADY_STATE_T6.Text = "0.25"
         '
-        'CheckBox_X_Mg_T6
+        'CheckBox_X_MajorGrid_T6
         '
-        Me.CheckBox_X_Mg_T6.Location = New System.Drawing.Point(6, 262)
-        Me.CheckBox_X_Mg_T6.Name = "CheckBox_X_Mg_T6"
-        Me.CheckBox_X_Mg_T6.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_X_Mg_T6.Text = "X MAJ"
+        Me.CheckBox_X_MajorGrid_T6.Location = New System.Drawing.Point(6, 262)
+        Me.CheckBox_X_MajorGrid_T6.Name = "CheckBox_X_MajorGrid_T6"
+        Me.CheckBox_X_MajorGrid_T6.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_X_MajorGrid_T6.Text = "X MAJ"
         '
-        'CheckBox_Xmg_T6
+        'CheckBox_X_MinorGrid_T6
         '
-        Me.CheckBox_Xmg_T6.Location = New System.Drawing.Point(80, 262)
-        Me.CheckBox_Xmg_T6.Name = "CheckBox_Xmg_T6"
-        Me.CheckBox_Xmg_T6.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_Xmg_T6.Text = "X MIN"
+        Me.CheckBox_X_MinorGrid_T6.Location = New System.Drawing.Point(80, 262)
+        Me.CheckBox_X_MinorGrid_T6.Name = "CheckBox_X_MinorGrid_T6"
+        Me.CheckBox_X_MinorGrid_T6.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_X_MinorGrid_T6.Text = "X MIN"
         '
-        'CheckBox_Y_Mg_T6
+        'CheckBox_Y_MajorGrid_T6
         '
-        Me.CheckBox_Y_Mg_T6.Location = New System.Drawing.Point(154, 262)
-        Me.CheckBox_Y_Mg_T6.Name = "CheckBox_Y_Mg_T6"
-        Me.CheckBox_Y_Mg_T6.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_Y_Mg_T6.Text = "Y MAJ"
+        Me.CheckBox_Y_MajorGrid_T6.Location = New System.Drawing.Point(154, 262)
+        Me.CheckBox_Y_MajorGrid_T6.Name = "CheckBox_Y_MajorGrid_T6"
+        Me.CheckBox_Y_MajorGrid_T6.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_Y_MajorGrid_T6.Text = "Y MAJ"
         '
-        'CheckBox_Ymg_T6
+        'CheckBox_Y_MinorGrid_T6
         '
-        Me.CheckBox_Ymg_T6.Location = New System.Drawing.Point(228, 262)
-        Me.CheckBox_Ymg_T6.Name = "CheckBox_Ymg_T6"
-        Me.CheckBox_Ymg_T6.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_Ymg_T6.Text = "Y MIN"
+        Me.CheckBox_Y_MinorGrid_T6.Location = New System.Drawing.Point(228, 262)
+        Me.CheckBox_Y_MinorGrid_T6.Name = "CheckBox_Y_MinorGrid_T6"
+        Me.CheckBox_Y_MinorGrid_T6.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_Y_MinorGrid_T6.Text = "Y MIN"
         '
         'Label_NOTES_T6
         '
@@ -4227,33 +4227,33 @@ Partial Class GARVEVEL_APP
         Me.TextBox_STEADY_STATE_T7.Size = New System.Drawing.Size(50, 20)
         Me.TextBox_STEADY_STATE_T7.Text = "0.25"
         '
-        'CheckBox_X_Mg_T7
+        'CheckBox_X_MajorGrid_T7
         '
-        Me.CheckBox_X_Mg_T7.Location = New System.Drawing.Point(6, 262)
-        Me.CheckBox_X_Mg_T7.Name = "CheckBox_X_Mg_T7"
-        Me.CheckBox_X_Mg_T7.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_X_Mg_T7.Text = "X MAJ"
+        Me.CheckBox_X_MajorGrid_T7.Location = New System.Drawing.Point(6, 262)
+        Me.CheckBox_X_MajorGrid_T7.Name = "CheckBox_X_MajorGrid_T7"
+        Me.CheckBox_X_MajorGrid_T7.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_X_MajorGrid_T7.Text = "X MAJ"
         '
-        'CheckBox_Xmg_T7
+        'CheckBox_X_MinorGrid_T7
         '
-        Me.CheckBox_Xmg_T7.Location = New System.Drawing.Point(80, 262)
-        Me.CheckBox_Xmg_T7.Name = "CheckBox_Xmg_T7"
-        Me.CheckBox_Xmg_T7.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_Xmg_T7.Text = "X MIN"
+        Me.CheckBox_X_MinorGrid_T7.Location = New System.Drawing.Point(80, 262)
+        Me.CheckBox_X_MinorGrid_T7.Name = "CheckBox_X_MinorGrid_T7"
+        Me.CheckBox_X_MinorGrid_T7.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_X_MinorGrid_T7.Text = "X MIN"
         '
-        'CheckBox_Y_Mg_T7
+        'CheckBox_Y_MajorGrid_T7
         '
-        Me.CheckBox_Y_Mg_T7.Location = New System.Drawing.Point(154, 262)
-        Me.CheckBox_Y_Mg_T7.Name = "CheckBox_Y_Mg_T7"
-        Me.CheckBox_Y_Mg_T7.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_Y_Mg_T7.Text = "Y MAJ"
+        Me.CheckBox_Y_MajorGrid_T7.Location = New System.Drawing.Point(154, 262)
+        Me.CheckBox_Y_MajorGrid_T7.Name = "CheckBox_Y_MajorGrid_T7"
+        Me.CheckBox_Y_MajorGrid_T7.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_Y_MajorGrid_T7.Text = "Y MAJ"
         '
-        'CheckBox_Ymg_T7
+        'CheckBox_Y_MinorGrid_T7
         '
-        Me.CheckBox_Ymg_T7.Location = New System.Drawing.Point(228, 262)
-        Me.CheckBox_Ymg_T7.Name = "CheckBox_Ymg_T7"
-        Me.CheckBox_Ymg_T7.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_Ymg_T7.Text = "Y MIN"
+        Me.CheckBox_Y_MinorGrid_T7.Location = New System.Drawing.Point(228, 262)
+        Me.CheckBox_Y_MinorGrid_T7.Name = "CheckBox_Y_MinorGrid_T7"
+        Me.CheckBox_Y_MinorGrid_T7.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_Y_MinorGrid_T7.Text = "Y MIN"
         '
         'Label100
         '
@@ -4601,33 +4601,33 @@ Partial Class GARVEVEL_APP
         Me.TextBox_STEADY_STATE_T8.Size = New System.Drawing.Size(50, 20)
         Me.TextBox_STEADY_STATE_T8.Text = "0.25"
         '
-        'CheckBox_X_Mg_T8
+        'CheckBox_X_MajorGrid_T8
         '
-        Me.CheckBox_X_Mg_T8.Location = New System.Drawing.Point(6, 262)
-        Me.CheckBox_X_Mg_T8.Name = "CheckBox_X_Mg_T8"
-        Me.CheckBox_X_Mg_T8.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_X_Mg_T8.Text = "X MAJ"
+        Me.CheckBox_X_MajorGrid_T8.Location = New System.Drawing.Point(6, 262)
+        Me.CheckBox_X_MajorGrid_T8.Name = "CheckBox_X_MajorGrid_T8"
+        Me.CheckBox_X_MajorGrid_T8.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_X_MajorGrid_T8.Text = "X MAJ"
         '
-        'CheckBox_Xmg_T8
+        'CheckBox_X_MinorGrid_T8
         '
-        Me.CheckBox_Xmg_T8.Location = New System.Drawing.Point(80, 262)
-        Me.CheckBox_Xmg_T8.Name = "CheckBox_Xmg_T8"
-        Me.CheckBox_Xmg_T8.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_Xmg_T8.Text = "X MIN"
+        Me.CheckBox_X_MinorGrid_T8.Location = New System.Drawing.Point(80, 262)
+        Me.CheckBox_X_MinorGrid_T8.Name = "CheckBox_X_MinorGrid_T8"
+        Me.CheckBox_X_MinorGrid_T8.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_X_MinorGrid_T8.Text = "X MIN"
         '
-        'CheckBox_Y_Mg_T8
+        'CheckBox_Y_MajorGrid_T8
         '
-        Me.CheckBox_Y_Mg_T8.Location = New System.Drawing.Point(154, 262)
-        Me.CheckBox_Y_Mg_T8.Name = "CheckBox_Y_Mg_T8"
-        Me.CheckBox_Y_Mg_T8.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_Y_Mg_T8.Text = "Y MAJ"
+        Me.CheckBox_Y_MajorGrid_T8.Location = New System.Drawing.Point(154, 262)
+        Me.CheckBox_Y_MajorGrid_T8.Name = "CheckBox_Y_MajorGrid_T8"
+        Me.CheckBox_Y_MajorGrid_T8.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_Y_MajorGrid_T8.Text = "Y MAJ"
         '
-        'CheckBox_Ymg_T8
+        'CheckBox_Y_MinorGrid_T8
         '
-        Me.CheckBox_Ymg_T8.Location = New System.Drawing.Point(228, 262)
-        Me.CheckBox_Ymg_T8.Name = "CheckBox_Ymg_T8"
-        Me.CheckBox_Ymg_T8.Size = New System.Drawing.Size(70, 20)
-        Me.CheckBox_Ymg_T8.Text = "Y MIN"
+        Me.CheckBox_Y_MinorGrid_T8.Location = New System.Drawing.Point(228, 262)
+        Me.CheckBox_Y_MinorGrid_T8.Name = "CheckBox_Y_MinorGrid_T8"
+        Me.CheckBox_Y_MinorGrid_T8.Size = New System.Drawing.Size(70, 20)
+        Me.CheckBox_Y_MinorGrid_T8.Text = "Y MIN"
         '
         'Label114
         '

@@ -278,17 +278,17 @@ Partial Public Class GARVEVEL_APP
         Label_CLASS_T2.Visible = False
         Label_M_LEVEL_T2.Visible = False
     End Sub
-    Private Sub CheckBox_X_Mg_T2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_X_Mg_T2.CheckedChanged
-        If CheckBox_X_Mg_T2.Checked = True Then Chart_T2.ChartAreas("ChartArea_T2").AxisX.MajorGrid.Enabled = True Else Chart_T2.ChartAreas("ChartArea_T2").AxisX.MajorGrid.Enabled = False
+    Private Sub CheckBox_X_MajorGrid_T2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_X_MajorGrid_T2.CheckedChanged
+        If CheckBox_X_MajorGrid_T2.Checked = True Then Chart_T2.ChartAreas("ChartArea_T2").AxisX.MajorGrid.Enabled = True Else Chart_T2.ChartAreas("ChartArea_T2").AxisX.MajorGrid.Enabled = False
     End Sub
-    Private Sub CheckBox_Xmg_T2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Xmg_T2.CheckedChanged
-        If CheckBox_Xmg_T2.Checked = True Then Chart_T2.ChartAreas("ChartArea_T2").AxisX.MinorGrid.Enabled = True Else Chart_T2.ChartAreas("ChartArea_T2").AxisX.MinorGrid.Enabled = False
+    Private Sub CheckBox_X_MinorGrid_T2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_X_MinorGrid_T2.CheckedChanged
+        If CheckBox_X_MinorGrid_T2.Checked = True Then Chart_T2.ChartAreas("ChartArea_T2").AxisX.MinorGrid.Enabled = True Else Chart_T2.ChartAreas("ChartArea_T2").AxisX.MinorGrid.Enabled = False
     End Sub
-    Private Sub CheckBox_Y_Mg_T2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Y_Mg_T2.CheckedChanged
-        If CheckBox_Y_Mg_T2.Checked = True Then Chart_T2.ChartAreas("ChartArea_T2").AxisY.MajorGrid.Enabled = True Else Chart_T2.ChartAreas("ChartArea_T2").AxisY.MajorGrid.Enabled = False
+    Private Sub CheckBox_Y_MajorGrid_T2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Y_MajorGrid_T2.CheckedChanged
+        If CheckBox_Y_MajorGrid_T2.Checked = True Then Chart_T2.ChartAreas("ChartArea_T2").AxisY.MajorGrid.Enabled = True Else Chart_T2.ChartAreas("ChartArea_T2").AxisY.MajorGrid.Enabled = False
     End Sub
-    Private Sub CheckBox_Ymg_T2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Ymg_T2.CheckedChanged
-        If CheckBox_Ymg_T2.Checked = True Then Chart_T2.ChartAreas("ChartArea_T2").AxisY.MinorGrid.Enabled = True Else Chart_T2.ChartAreas("ChartArea_T2").AxisY.MinorGrid.Enabled = False
+    Private Sub CheckBox_Y_MinorGrid_T2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Y_MinorGrid_T2.CheckedChanged
+        If CheckBox_Y_MinorGrid_T2.Checked = True Then Chart_T2.ChartAreas("ChartArea_T2").AxisY.MinorGrid.Enabled = True Else Chart_T2.ChartAreas("ChartArea_T2").AxisY.MinorGrid.Enabled = False
     End Sub
 
     Private Sub TextBox_Ymin_T2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_Ymin_T2.TextChanged
@@ -335,10 +335,10 @@ Partial Public Class GARVEVEL_APP
         TextBox_Ymin_T2.Clear()
         TextBox_Xmax_T2.Clear()
         TextBox_Ymax_T2.Clear()
-        CheckBox_X_Mg_T2.Checked = False
-        CheckBox_Y_Mg_T2.Checked = False
-        CheckBox_Xmg_T2.Checked = False
-        CheckBox_Ymg_T2.Checked = False
+        CheckBox_X_MajorGrid_T2.Checked = False
+        CheckBox_Y_MajorGrid_T2.Checked = False
+        CheckBox_X_MinorGrid_T2.Checked = False
+        CheckBox_Y_MinorGrid_T2.Checked = False
         CheckBox_WAIVER_T2.Checked = False
         TextBox_WAIVER_T2.Text = "0.5"
         CheckBox_INCREMENTAL_T2.Checked = True

@@ -277,9 +277,9 @@ Partial Public Class GARVEVEL_APP
 
     End Sub
 
-    Private Sub CheckBox_X_Mg_T1_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox_X_Mg_T1.CheckedChanged
+    Private Sub CheckBox_X_MajorGrid_T1_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox_X_MajorGrid_T1.CheckedChanged
 
-        If CheckBox_X_Mg_T1.Checked = True Then
+        If CheckBox_X_MajorGrid_T1.Checked = True Then
 
             Chart_T1.ChartAreas("ChartArea_T1").AxisX.MajorGrid.Enabled = True
 
@@ -290,9 +290,9 @@ Partial Public Class GARVEVEL_APP
         End If
 
     End Sub
-    Private Sub CheckBox_Xmg_T1_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox_Xmg_T1.CheckedChanged
+    Private Sub CheckBox_X_MinorGrid_T1_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox_X_MinorGrid_T1.CheckedChanged
 
-        If CheckBox_Xmg_T1.Checked = True Then
+        If CheckBox_X_MinorGrid_T1.Checked = True Then
 
             Chart_T1.ChartAreas("ChartArea_T1").AxisX.MinorGrid.Enabled = True
 
@@ -304,9 +304,9 @@ Partial Public Class GARVEVEL_APP
 
     End Sub
 
-    Private Sub CheckBox_Y_Mg_T1_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox_Y_Mg_T1.CheckedChanged
+    Private Sub CheckBox_Y_MajorGrid_T1_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox_Y_MajorGrid_T1.CheckedChanged
 
-        If CheckBox_Y_Mg_T1.Checked = True Then
+        If CheckBox_Y_MajorGrid_T1.Checked = True Then
 
             Chart_T1.ChartAreas("ChartArea_T1").AxisY.MajorGrid.Enabled = True
 
@@ -318,9 +318,9 @@ Partial Public Class GARVEVEL_APP
 
     End Sub
 
-    Private Sub CheckBox_Ymg_T1_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox_Ymg_T1.CheckedChanged
+    Private Sub CheckBox_Y_MinorGrid_T1_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox_Y_MinorGrid_T1.CheckedChanged
 
-        If CheckBox_Ymg_T1.Checked = True Then
+        If CheckBox_Y_MinorGrid_T1.Checked = True Then
 
             Chart_T1.ChartAreas("ChartArea_T1").AxisY.MinorGrid.Enabled = True
 
@@ -398,10 +398,10 @@ Partial Public Class GARVEVEL_APP
         TextBox_Ymin_T1.Clear()
         TextBox_Xmax_T1.Clear()
         TextBox_Ymax_T1.Clear()
-        CheckBox_X_Mg_T1.Checked = False
-        CheckBox_Y_Mg_T1.Checked = False
-        CheckBox_Xmg_T1.Checked = False
-        CheckBox_Ymg_T1.Checked = False
+        CheckBox_X_MajorGrid_T1.Checked = False
+        CheckBox_Y_MajorGrid_T1.Checked = False
+        CheckBox_X_MinorGrid_T1.Checked = False
+        CheckBox_Y_MinorGrid_T1.Checked = False
 
         '' first checkbox
         CheckBox_WAIVER_T1.Checked = False

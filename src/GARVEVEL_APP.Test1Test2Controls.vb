@@ -3,12 +3,11 @@ Partial Public Class GARVEVEL_APP
 
     ''' <summary>
     ''' WithEvents lets any method with a Handles clause on this field receive the control's events.
-    ''' Assigning a new control to the field moves those handlers to it. This box and
-    ''' CheckBox_Ymg_T2 below differ only by an underscore, so check which one a handler names.
+    ''' Assigning a new control to the field moves those handlers to it.
     ''' </summary>
-    Friend WithEvents CheckBox_Y_Mg_T2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_Y_MajorGrid_T2 As System.Windows.Forms.CheckBox
     Friend WithEvents Label22 As System.Windows.Forms.Label
-    Friend WithEvents CheckBox_Ymg_T2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_Y_MinorGrid_T2 As System.Windows.Forms.CheckBox
     Friend WithEvents Label_Mgr_T2 As System.Windows.Forms.Label
     Friend WithEvents Label_Isp_T2 As System.Windows.Forms.Label
     Friend WithEvents Label_Ito_T2 As System.Windows.Forms.Label
@@ -69,20 +68,12 @@ Partial Public Class GARVEVEL_APP
     Friend WithEvents TextBox_Xmin_T1 As System.Windows.Forms.TextBox
     Friend WithEvents TextBox_INPUT_T1 As System.Windows.Forms.TextBox
     Friend WithEvents TextBox_OUTPUT_T1 As System.Windows.Forms.TextBox
-    ''' <summary>
-    ''' This is a different field from CheckBox_Xmg_T1 two lines below; the names differ only by an
-    ''' underscore.
-    ''' </summary>
-    Friend WithEvents CheckBox_X_Mg_T1 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_X_MajorGrid_T1 As System.Windows.Forms.CheckBox
     Friend WithEvents Label6 As System.Windows.Forms.Label
-    Friend WithEvents CheckBox_Xmg_T1 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_X_MinorGrid_T1 As System.Windows.Forms.CheckBox
     Friend WithEvents Label_TFmax_T1 As System.Windows.Forms.Label
-    ''' <summary>
-    ''' This is a different field from CheckBox_Ymg_T1 two lines below; the names differ only by an
-    ''' underscore.
-    ''' </summary>
-    Friend WithEvents CheckBox_Y_Mg_T1 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_Y_MajorGrid_T1 As System.Windows.Forms.CheckBox
     Friend WithEvents Label8 As System.Windows.Forms.Label
-    Friend WithEvents CheckBox_Ymg_T1 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_Y_MinorGrid_T1 As System.Windows.Forms.CheckBox
     Friend WithEvents Label_Mgr_T1 As System.Windows.Forms.Label
 End Class

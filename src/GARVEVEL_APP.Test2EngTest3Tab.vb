@@ -308,32 +308,32 @@ Partial Public Class GARVEVEL_APP
         Label_M_LEVEL_T3.Visible = False
     End Sub
 
-    Private Sub CheckBox_X_Mg_T3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_X_Mg_T3.CheckedChanged
-        If CheckBox_X_Mg_T3.Checked = True Then
+    Private Sub CheckBox_X_MajorGrid_T3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_X_MajorGrid_T3.CheckedChanged
+        If CheckBox_X_MajorGrid_T3.Checked = True Then
             Me.Chart_T3.ChartAreas.Item("ChartArea_T3").AxisX.MajorGrid.Enabled = True
         Else
             Me.Chart_T3.ChartAreas.Item("ChartArea_T3").AxisX.MajorGrid.Enabled = False
         End If
     End Sub
 
-    Private Sub CheckBox_Xmg_T3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Xmg_T3.CheckedChanged
-        If CheckBox_Xmg_T3.Checked = True Then
+    Private Sub CheckBox_X_MinorGrid_T3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_X_MinorGrid_T3.CheckedChanged
+        If CheckBox_X_MinorGrid_T3.Checked = True Then
             Me.Chart_T3.ChartAreas.Item("ChartArea_T3").AxisX.MinorGrid.Enabled = True
         Else
             Me.Chart_T3.ChartAreas.Item("ChartArea_T3").AxisX.MinorGrid.Enabled = False
         End If
     End Sub
 
-    Private Sub CheckBox_Y_Mg_T3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Y_Mg_T3.CheckedChanged
-        If CheckBox_Y_Mg_T3.Checked = True Then
+    Private Sub CheckBox_Y_MajorGrid_T3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Y_MajorGrid_T3.CheckedChanged
+        If CheckBox_Y_MajorGrid_T3.Checked = True Then
             Me.Chart_T3.ChartAreas.Item("ChartArea_T3").AxisY.MajorGrid.Enabled = True
         Else
             Me.Chart_T3.ChartAreas.Item("ChartArea_T3").AxisY.MajorGrid.Enabled = False
         End If
     End Sub
 
-    Private Sub CheckBox_Ymg_T3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Ymg_T3.CheckedChanged
-        If CheckBox_Ymg_T3.Checked = True Then
+    Private Sub CheckBox_Y_MinorGrid_T3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Y_MinorGrid_T3.CheckedChanged
+        If CheckBox_Y_MinorGrid_T3.Checked = True Then
             Me.Chart_T3.ChartAreas.Item("ChartArea_T3").AxisY.MinorGrid.Enabled = True
         Else
             Me.Chart_T3.ChartAreas.Item("ChartArea_T3").AxisY.MinorGrid.Enabled = False
@@ -396,10 +396,10 @@ Partial Public Class GARVEVEL_APP
         TextBox_Ymin_T3.Clear()
         TextBox_Xmax_T3.Clear()
         TextBox_Ymax_T3.Clear()
-        CheckBox_X_Mg_T3.Checked = False
-        CheckBox_Y_Mg_T3.Checked = False
-        CheckBox_Xmg_T3.Checked = False
-        CheckBox_Ymg_T3.Checked = False
+        CheckBox_X_MajorGrid_T3.Checked = False
+        CheckBox_Y_MajorGrid_T3.Checked = False
+        CheckBox_X_MinorGrid_T3.Checked = False
+        CheckBox_Y_MinorGrid_T3.Checked = False
         CheckBox_WAIVER_T3.Checked = False
         TextBox_WAIVER_T3.Text = "0.5"
         CheckBox_INCREMENTAL_T3.Checked = True

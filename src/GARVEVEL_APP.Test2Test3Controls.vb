@@ -11,13 +11,13 @@ Partial Public Class GARVEVEL_APP
     ''' Assigning a new control to one of these fields moves those handlers to the new instance and
     ''' detaches them from the old one.
     ''' </summary>
-    Friend WithEvents CheckBox_X_Mg_T3 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_X_MajorGrid_T3 As System.Windows.Forms.CheckBox
     Friend WithEvents Label34 As System.Windows.Forms.Label
-    Friend WithEvents CheckBox_Xmg_T3 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_X_MinorGrid_T3 As System.Windows.Forms.CheckBox
     Friend WithEvents Label_TFmax_T3 As System.Windows.Forms.Label
-    Friend WithEvents CheckBox_Y_Mg_T3 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_Y_MajorGrid_T3 As System.Windows.Forms.CheckBox
     Friend WithEvents Label36 As System.Windows.Forms.Label
-    Friend WithEvents CheckBox_Ymg_T3 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_Y_MinorGrid_T3 As System.Windows.Forms.CheckBox
     Friend WithEvents Label_Mgr_T3 As System.Windows.Forms.Label
     Friend WithEvents Label_Isp_T3 As System.Windows.Forms.Label
     Friend WithEvents Label_Ito_T3 As System.Windows.Forms.Label
@@ -75,9 +75,9 @@ Partial Public Class GARVEVEL_APP
     Friend WithEvents TextBox_Xmin_T2 As System.Windows.Forms.TextBox
     Friend WithEvents TextBox_INPUT_T2 As System.Windows.Forms.TextBox
     Friend WithEvents TextBox_OUTPUT_T2 As System.Windows.Forms.TextBox
-    Friend WithEvents CheckBox_X_Mg_T2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_X_MajorGrid_T2 As System.Windows.Forms.CheckBox
     Friend WithEvents Label20 As System.Windows.Forms.Label
-    Friend WithEvents CheckBox_Xmg_T2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_X_MinorGrid_T2 As System.Windows.Forms.CheckBox
     Friend WithEvents Label_TFmax_T2 As System.Windows.Forms.Label
 #End Region
 

@@ -360,32 +360,32 @@ Partial Public Class GARVEVEL_APP
         Label_M_LEVEL_T4.Visible = False
     End Sub
 
-    Private Sub CheckBox_X_Mg_T4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_X_Mg_T4.CheckedChanged
-        If CheckBox_X_Mg_T4.Checked = True Then
+    Private Sub CheckBox_X_MajorGrid_T4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_X_MajorGrid_T4.CheckedChanged
+        If CheckBox_X_MajorGrid_T4.Checked = True Then
             Chart_T4.ChartAreas("ChartArea_T4").AxisX.MajorGrid.Enabled = True
         Else
             Chart_T4.ChartAreas("ChartArea_T4").AxisX.MajorGrid.Enabled = False
         End If
     End Sub
 
-    Private Sub CheckBox_Xmg_T4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Xmg_T4.CheckedChanged
-        If CheckBox_Xmg_T4.Checked = True Then
+    Private Sub CheckBox_X_MinorGrid_T4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_X_MinorGrid_T4.CheckedChanged
+        If CheckBox_X_MinorGrid_T4.Checked = True Then
             Chart_T4.ChartAreas("ChartArea_T4").AxisX.MinorGrid.Enabled = True
         Else
             Chart_T4.ChartAreas("ChartArea_T4").AxisX.MinorGrid.Enabled = False
         End If
     End Sub
 
-    Private Sub CheckBox_Y_Mg_T4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Y_Mg_T4.CheckedChanged
-        If CheckBox_Y_Mg_T4.Checked = True Then
+    Private Sub CheckBox_Y_MajorGrid_T4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Y_MajorGrid_T4.CheckedChanged
+        If CheckBox_Y_MajorGrid_T4.Checked = True Then
             Chart_T4.ChartAreas("ChartArea_T4").AxisY.MajorGrid.Enabled = True
         Else
             Chart_T4.ChartAreas("ChartArea_T4").AxisY.MajorGrid.Enabled = False
         End If
     End Sub
 
-    Private Sub CheckBox_Ymg_T4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Ymg_T4.CheckedChanged
-        If CheckBox_Ymg_T4.Checked = True Then
+    Private Sub CheckBox_Y_MinorGrid_T4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Y_MinorGrid_T4.CheckedChanged
+        If CheckBox_Y_MinorGrid_T4.Checked = True Then
             Chart_T4.ChartAreas("ChartArea_T4").AxisY.MinorGrid.Enabled = True
         Else
             Chart_T4.ChartAreas("ChartArea_T4").AxisY.MinorGrid.Enabled = False
@@ -448,10 +448,10 @@ Partial Public Class GARVEVEL_APP
         TextBox_Ymax_T4.Clear()
 
         ' Unchecking these fires their handlers, which switch the grids off.
-        CheckBox_X_Mg_T4.Checked = False
-        CheckBox_Y_Mg_T4.Checked = False
-        CheckBox_Xmg_T4.Checked = False
-        CheckBox_Ymg_T4.Checked = False
+        CheckBox_X_MajorGrid_T4.Checked = False
+        CheckBox_Y_MajorGrid_T4.Checked = False
+        CheckBox_X_MinorGrid_T4.Checked = False
+        CheckBox_Y_MinorGrid_T4.Checked = False
 
         CheckBox_WAIVER_T4.Checked = False
         ' These restore the default waiver, increment and steady-state values.

@@ -6,13 +6,13 @@ Partial Class GARVEVEL_APP
     Friend WithEvents TextBox_Xmin_T4 As System.Windows.Forms.TextBox
     Friend WithEvents TextBox_INPUT_T4 As System.Windows.Forms.TextBox
     Friend WithEvents TextBox_OUTPUT_T4 As System.Windows.Forms.TextBox
-    Friend WithEvents CheckBox_X_Mg_T4 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_X_MajorGrid_T4 As System.Windows.Forms.CheckBox
     Friend WithEvents Label48 As System.Windows.Forms.Label
-    Friend WithEvents CheckBox_Xmg_T4 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_X_MinorGrid_T4 As System.Windows.Forms.CheckBox
     Friend WithEvents Label_TFmax_T4 As System.Windows.Forms.Label
-    Friend WithEvents CheckBox_Y_Mg_T4 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_Y_MajorGrid_T4 As System.Windows.Forms.CheckBox
     Friend WithEvents Label50 As System.Windows.Forms.Label
-    Friend WithEvents CheckBox_Ymg_T4 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_Y_MinorGrid_T4 As System.Windows.Forms.CheckBox
     Friend WithEvents Label_Mgr_T4 As System.Windows.Forms.Label
     Friend WithEvents Label_Isp_T4 As System.Windows.Forms.Label
     Friend WithEvents Label_Ito_T4 As System.Windows.Forms.Label

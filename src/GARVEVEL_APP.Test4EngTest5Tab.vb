@@ -37,11 +37,11 @@ Partial Public Class GARVEVEL_APP
     Friend WithEvents TextBox_Xmin_T5 As System.Windows.Forms.TextBox
     Friend WithEvents TextBox_INPUT_T5 As System.Windows.Forms.TextBox
     Friend WithEvents TextBox_OUTPUT_T5 As System.Windows.Forms.TextBox
-    Friend WithEvents CheckBox_X_Mg_T5 As System.Windows.Forms.CheckBox
-    Friend WithEvents CheckBox_Xmg_T5 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_X_MajorGrid_T5 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_X_MinorGrid_T5 As System.Windows.Forms.CheckBox
     Friend WithEvents Label_TFmax_T5 As System.Windows.Forms.Label
-    Friend WithEvents CheckBox_Y_Mg_T5 As System.Windows.Forms.CheckBox
-    Friend WithEvents CheckBox_Ymg_T5 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_Y_MajorGrid_T5 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_Y_MinorGrid_T5 As System.Windows.Forms.CheckBox
     Friend WithEvents Label_Mgr_T5 As System.Windows.Forms.Label
     Friend WithEvents Label_Isp_T5 As System.Windows.Forms.Label
     Friend WithEvents Label_Ito_T5 As System.Windows.Forms.Label
@@ -404,8 +404,8 @@ Partial Public Class GARVEVEL_APP
     End Sub
 
 
-    Private Sub CheckBox_X_Mg_T5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_X_Mg_T5.CheckedChanged
-        If Me.CheckBox_X_Mg_T5.Checked = True Then
+    Private Sub CheckBox_X_MajorGrid_T5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_X_MajorGrid_T5.CheckedChanged
+        If Me.CheckBox_X_MajorGrid_T5.Checked = True Then
             Me.Chart_T5.ChartAreas("ChartArea_T5").AxisX.MajorGrid.Enabled = True
         Else
             Me.Chart_T5.ChartAreas("ChartArea_T5").AxisX.MajorGrid.Enabled = False
@@ -413,8 +413,8 @@ Partial Public Class GARVEVEL_APP
     End Sub
 
 
-    Private Sub CheckBox_Xmg_T5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Xmg_T5.CheckedChanged
-        If Me.CheckBox_Xmg_T5.Checked = True Then
+    Private Sub CheckBox_X_MinorGrid_T5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_X_MinorGrid_T5.CheckedChanged
+        If Me.CheckBox_X_MinorGrid_T5.Checked = True Then
             Me.Chart_T5.ChartAreas("ChartArea_T5").AxisX.MinorGrid.Enabled = True
         Else
             Me.Chart_T5.ChartAreas("ChartArea_T5").AxisX.MinorGrid.Enabled = False
@@ -423,8 +423,8 @@ Partial Public Class GARVEVEL_APP
     End Sub
 
 
-    Private Sub CheckBox_Y_Mg_T5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Y_Mg_T5.CheckedChanged
-        If Me.CheckBox_Y_Mg_T5.Checked = True Then
+    Private Sub CheckBox_Y_MajorGrid_T5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Y_MajorGrid_T5.CheckedChanged
+        If Me.CheckBox_Y_MajorGrid_T5.Checked = True Then
             Me.Chart_T5.ChartAreas("ChartArea_T5").AxisY.MajorGrid.Enabled = True
         Else
             Me.Chart_T5.ChartAreas("ChartArea_T5").AxisY.MajorGrid.Enabled = False
@@ -433,8 +433,8 @@ Partial Public Class GARVEVEL_APP
     End Sub
 
 
-    Private Sub CheckBox_Ymg_T5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Ymg_T5.CheckedChanged
-        If Me.CheckBox_Ymg_T5.Checked = True Then
+    Private Sub CheckBox_Y_MinorGrid_T5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Y_MinorGrid_T5.CheckedChanged
+        If Me.CheckBox_Y_MinorGrid_T5.Checked = True Then
             Me.Chart_T5.ChartAreas("ChartArea_T5").AxisY.MinorGrid.Enabled = True
         Else
             Me.Chart_T5.ChartAreas("ChartArea_T5").AxisY.MinorGrid.Enabled = False
@@ -498,10 +498,10 @@ Partial Public Class GARVEVEL_APP
         TextBox_Xmax_T5.Clear()
         TextBox_Ymax_T5.Clear()
 
-        CheckBox_X_Mg_T5.Checked = False
-        CheckBox_Y_Mg_T5.Checked = False
-        CheckBox_Xmg_T5.Checked = False
-        CheckBox_Ymg_T5.Checked = False
+        CheckBox_X_MajorGrid_T5.Checked = False
+        CheckBox_Y_MajorGrid_T5.Checked = False
+        CheckBox_X_MinorGrid_T5.Checked = False
+        CheckBox_Y_MinorGrid_T5.Checked = False
 
         CheckBox_WAIVER_T5.Checked = False
         TextBox_WAIVER_T5.Text = "0.5"

@@ -36,11 +36,11 @@ Partial Public Class GARVEVEL_APP
     Friend WithEvents TextBox_Xmin_T6 As System.Windows.Forms.TextBox
     Friend WithEvents TextBox_INPUT_T6 As System.Windows.Forms.TextBox
     Friend WithEvents TextBox_OUTPUT_T6 As System.Windows.Forms.TextBox
-    Friend WithEvents CheckBox_X_Mg_T6 As System.Windows.Forms.CheckBox
-    Friend WithEvents CheckBox_Xmg_T6 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_X_MajorGrid_T6 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_X_MinorGrid_T6 As System.Windows.Forms.CheckBox
     Friend WithEvents Label_TFmax_T6 As System.Windows.Forms.Label
-    Friend WithEvents CheckBox_Y_Mg_T6 As System.Windows.Forms.CheckBox
-    Friend WithEvents CheckBox_Ymg_T6 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_Y_MajorGrid_T6 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_Y_MinorGrid_T6 As System.Windows.Forms.CheckBox
     Friend WithEvents Label_Mgr_T6 As System.Windows.Forms.Label
     Friend WithEvents Label_Isp_T6 As System.Windows.Forms.Label
     Friend WithEvents Label_Ito_T6 As System.Windows.Forms.Label
@@ -354,29 +354,29 @@ Partial Public Class GARVEVEL_APP
 #End Region
 
 #Region "PLOT AXIS"
-    Private Sub CheckBox_X_Mg_T6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_X_Mg_T6.CheckedChanged
-        If CheckBox_X_Mg_T6.Checked = True Then
+    Private Sub CheckBox_X_MajorGrid_T6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_X_MajorGrid_T6.CheckedChanged
+        If CheckBox_X_MajorGrid_T6.Checked = True Then
             Chart_T6.ChartAreas("ChartArea_T6").AxisX.MajorGrid.Enabled = True
         Else
             Chart_T6.ChartAreas("ChartArea_T6").AxisX.MajorGrid.Enabled = False
         End If
     End Sub
-    Private Sub CheckBox_Xmg_T6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Xmg_T6.CheckedChanged
-        If CheckBox_Xmg_T6.Checked = True Then
+    Private Sub CheckBox_X_MinorGrid_T6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_X_MinorGrid_T6.CheckedChanged
+        If CheckBox_X_MinorGrid_T6.Checked = True Then
             Chart_T6.ChartAreas("ChartArea_T6").AxisX.MinorGrid.Enabled = True
         Else
             Chart_T6.ChartAreas("ChartArea_T6").AxisX.MinorGrid.Enabled = False
         End If
     End Sub
-    Private Sub CheckBox_Y_Mg_T6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Y_Mg_T6.CheckedChanged
-        If CheckBox_Y_Mg_T6.Checked = True Then
+    Private Sub CheckBox_Y_MajorGrid_T6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Y_MajorGrid_T6.CheckedChanged
+        If CheckBox_Y_MajorGrid_T6.Checked = True Then
             Chart_T6.ChartAreas("ChartArea_T6").AxisY.MajorGrid.Enabled = True
         Else
             Chart_T6.ChartAreas("ChartArea_T6").AxisY.MajorGrid.Enabled = False
         End If
     End Sub
-    Private Sub CheckBox_Ymg_T6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Ymg_T6.CheckedChanged
-        If CheckBox_Ymg_T6.Checked = True Then
+    Private Sub CheckBox_Y_MinorGrid_T6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Y_MinorGrid_T6.CheckedChanged
+        If CheckBox_Y_MinorGrid_T6.Checked = True Then
             Chart_T6.ChartAreas("ChartArea_T6").AxisY.MinorGrid.Enabled = True
         Else
             Chart_T6.ChartAreas("ChartArea_T6").AxisY.MinorGrid.Enabled = False
@@ -428,10 +428,10 @@ Partial Public Class GARVEVEL_APP
         TextBox_Xmax_T6.Clear()
         TextBox_Ymax_T6.Clear()
 
-        CheckBox_X_Mg_T6.Checked = False
-        CheckBox_Y_Mg_T6.Checked = False
-        CheckBox_Xmg_T6.Checked = False
-        CheckBox_Ymg_T6.Checked = False
+        CheckBox_X_MajorGrid_T6.Checked = False
+        CheckBox_Y_MajorGrid_T6.Checked = False
+        CheckBox_X_MinorGrid_T6.Checked = False
+        CheckBox_Y_MinorGrid_T6.Checked = False
 
         CheckBox_WAIVER_T6.Checked = False
         TextBox_WAIVER_T6.Text = "0.5"

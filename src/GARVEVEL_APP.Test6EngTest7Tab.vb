@@ -311,32 +311,32 @@ Partial Public Class GARVEVEL_APP
     End Sub
 
 
-    Private Sub CheckBox_X_Mg_T7_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox_X_Mg_T7.CheckedChanged
-        If CheckBox_X_Mg_T7.Checked = True Then
+    Private Sub CheckBox_X_MajorGrid_T7_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox_X_MajorGrid_T7.CheckedChanged
+        If CheckBox_X_MajorGrid_T7.Checked = True Then
             Chart_T7.ChartAreas("ChartArea_T7").AxisX.MajorGrid.Enabled = True
         Else
             Chart_T7.ChartAreas("ChartArea_T7").AxisX.MajorGrid.Enabled = False
         End If
     End Sub
 
-    Private Sub CheckBox_Xmg_T7_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox_Xmg_T7.CheckedChanged
-        If CheckBox_Xmg_T7.Checked = True Then
+    Private Sub CheckBox_X_MinorGrid_T7_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox_X_MinorGrid_T7.CheckedChanged
+        If CheckBox_X_MinorGrid_T7.Checked = True Then
             Chart_T7.ChartAreas("ChartArea_T7").AxisX.MinorGrid.Enabled = True
         Else
             Chart_T7.ChartAreas("ChartArea_T7").AxisX.MinorGrid.Enabled = False
         End If
     End Sub
 
-    Private Sub CheckBox_Y_Mg_T7_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox_Y_Mg_T7.CheckedChanged
-        If CheckBox_Y_Mg_T7.Checked = True Then
+    Private Sub CheckBox_Y_MajorGrid_T7_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox_Y_MajorGrid_T7.CheckedChanged
+        If CheckBox_Y_MajorGrid_T7.Checked = True Then
             Chart_T7.ChartAreas("ChartArea_T7").AxisY.MajorGrid.Enabled = True
         Else
             Chart_T7.ChartAreas("ChartArea_T7").AxisY.MajorGrid.Enabled = False
         End If
     End Sub
 
-    Private Sub CheckBox_Ymg_T7_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox_Ymg_T7.CheckedChanged
-        If CheckBox_Ymg_T7.Checked = True Then
+    Private Sub CheckBox_Y_MinorGrid_T7_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox_Y_MinorGrid_T7.CheckedChanged
+        If CheckBox_Y_MinorGrid_T7.Checked = True Then
             Chart_T7.ChartAreas("ChartArea_T7").AxisY.MinorGrid.Enabled = True
         Else
             Chart_T7.ChartAreas("ChartArea_T7").AxisY.MinorGrid.Enabled = False
@@ -395,10 +395,10 @@ Partial Public Class GARVEVEL_APP
         TextBox_Xmax_T7.Clear()
         TextBox_Ymax_T7.Clear()
 
-        CheckBox_X_Mg_T7.Checked = False
-        CheckBox_Y_Mg_T7.Checked = False
-        CheckBox_Xmg_T7.Checked = False
-        CheckBox_Ymg_T7.Checked = False
+        CheckBox_X_MajorGrid_T7.Checked = False
+        CheckBox_Y_MajorGrid_T7.Checked = False
+        CheckBox_X_MinorGrid_T7.Checked = False
+        CheckBox_Y_MinorGrid_T7.Checked = False
 
         ' These are the default processing settings a fresh test starts with.
         CheckBox_WAIVER_T7.Checked = False

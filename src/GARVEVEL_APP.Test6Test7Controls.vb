@@ -28,13 +28,13 @@ Partial Public Class GARVEVEL_APP
     Friend WithEvents TextBox_Xmin_T7 As System.Windows.Forms.TextBox
     Friend WithEvents TextBox_INPUT_T7 As System.Windows.Forms.TextBox
     Friend WithEvents TextBox_OUTPUT_T7 As System.Windows.Forms.TextBox
-    Friend WithEvents CheckBox_X_Mg_T7 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_X_MajorGrid_T7 As System.Windows.Forms.CheckBox
     Friend WithEvents Label90 As System.Windows.Forms.Label
-    Friend WithEvents CheckBox_Xmg_T7 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_X_MinorGrid_T7 As System.Windows.Forms.CheckBox
     Friend WithEvents Label_TFmax_T7 As System.Windows.Forms.Label
-    Friend WithEvents CheckBox_Y_Mg_T7 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_Y_MajorGrid_T7 As System.Windows.Forms.CheckBox
     Friend WithEvents Label92 As System.Windows.Forms.Label
-    Friend WithEvents CheckBox_Ymg_T7 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_Y_MinorGrid_T7 As System.Windows.Forms.CheckBox
     Friend WithEvents Label_Mgr_T7 As System.Windows.Forms.Label
     Friend WithEvents Label_Isp_T7 As System.Windows.Forms.Label
     Friend WithEvents Label_Ito_T7 As System.Windows.Forms.Label

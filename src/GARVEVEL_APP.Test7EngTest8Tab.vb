@@ -307,29 +307,29 @@ Partial Public Class GARVEVEL_APP
         Label_CLASS_T8.Visible = False
         Label_M_LEVEL_T8.Visible = False
     End Sub
-    Private Sub CheckBox_X_Mg_T8_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox_X_Mg_T8.CheckedChanged
-        If CheckBox_X_Mg_T8.Checked Then
+    Private Sub CheckBox_X_MajorGrid_T8_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox_X_MajorGrid_T8.CheckedChanged
+        If CheckBox_X_MajorGrid_T8.Checked Then
             Chart_T8.ChartAreas("ChartArea_T8").AxisX.MajorGrid.Enabled = True
         Else
             Chart_T8.ChartAreas("ChartArea_T8").AxisX.MajorGrid.Enabled = False
         End If
     End Sub
-    Private Sub CheckBox_Xmg_T8_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox_Xmg_T8.CheckedChanged
-        If CheckBox_Xmg_T8.Checked Then
+    Private Sub CheckBox_X_MinorGrid_T8_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox_X_MinorGrid_T8.CheckedChanged
+        If CheckBox_X_MinorGrid_T8.Checked Then
             Chart_T8.ChartAreas("ChartArea_T8").AxisX.MinorGrid.Enabled = True
         Else
             Chart_T8.ChartAreas("ChartArea_T8").AxisX.MinorGrid.Enabled = False
         End If
     End Sub
-    Private Sub CheckBox_Y_Mg_T8_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox_Y_Mg_T8.CheckedChanged
-        If CheckBox_Y_Mg_T8.Checked Then
+    Private Sub CheckBox_Y_MajorGrid_T8_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox_Y_MajorGrid_T8.CheckedChanged
+        If CheckBox_Y_MajorGrid_T8.Checked Then
             Chart_T8.ChartAreas("ChartArea_T8").AxisY.MajorGrid.Enabled = True
         Else
             Chart_T8.ChartAreas("ChartArea_T8").AxisY.MajorGrid.Enabled = False
         End If
     End Sub
-    Private Sub CheckBox_Ymg_T8_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox_Ymg_T8.CheckedChanged
-        If CheckBox_Ymg_T8.Checked Then
+    Private Sub CheckBox_Y_MinorGrid_T8_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox_Y_MinorGrid_T8.CheckedChanged
+        If CheckBox_Y_MinorGrid_T8.Checked Then
             Chart_T8.ChartAreas("ChartArea_T8").AxisY.MinorGrid.Enabled = True
         Else
             Chart_T8.ChartAreas("ChartArea_T8").AxisY.MinorGrid.Enabled = False
@@ -389,10 +389,10 @@ Partial Public Class GARVEVEL_APP
         TextBox_Xmax_T8.Clear()
         TextBox_Ymax_T8.Clear()
 
-        CheckBox_X_Mg_T8.Checked = False
-        CheckBox_Y_Mg_T8.Checked = False
-        CheckBox_Xmg_T8.Checked = False
-        CheckBox_Ymg_T8.Checked = False
+        CheckBox_X_MajorGrid_T8.Checked = False
+        CheckBox_Y_MajorGrid_T8.Checked = False
+        CheckBox_X_MinorGrid_T8.Checked = False
+        CheckBox_Y_MinorGrid_T8.Checked = False
 
         CheckBox_WAIVER_T8.Checked = False
         TextBox_WAIVER_T8.Text = "0.5"

@@ -26,13 +26,13 @@ Partial Class GARVEVEL_APP
     Friend WithEvents TextBox_Xmin_T8 As System.Windows.Forms.TextBox
     Friend WithEvents TextBox_INPUT_T8 As System.Windows.Forms.TextBox
     Friend WithEvents TextBox_OUTPUT_T8 As System.Windows.Forms.TextBox
-    Friend WithEvents CheckBox_X_Mg_T8 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_X_MajorGrid_T8 As System.Windows.Forms.CheckBox
     Friend WithEvents Label104 As System.Windows.Forms.Label
-    Friend WithEvents CheckBox_Xmg_T8 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_X_MinorGrid_T8 As System.Windows.Forms.CheckBox
     Friend WithEvents Label_TFmax_T8 As System.Windows.Forms.Label
-    Friend WithEvents CheckBox_Y_Mg_T8 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_Y_MajorGrid_T8 As System.Windows.Forms.CheckBox
     Friend WithEvents Label106 As System.Windows.Forms.Label
-    Friend WithEvents CheckBox_Ymg_T8 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_Y_MinorGrid_T8 As System.Windows.Forms.CheckBox
     Friend WithEvents Label_Mgr_T8 As System.Windows.Forms.Label
     Friend WithEvents Label_Isp_T8 As System.Windows.Forms.Label
     Friend WithEvents Label_Ito_T8 As System.Windows.Forms.Label

@@ -149,12 +149,12 @@ Public Class MainTabTests
                    form.CheckBox_CHA.Checked = True
                    Assert.False(form.CheckBox_CHB.Checked)
                    Dim click = GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                   For Each box In {form.CheckBox_X_MagorGrid, form.CheckBox_Y_MinorGrid}
+                   For Each box In {form.CheckBox_X_MajorGrid, form.CheckBox_Y_MinorGrid}
                        box.Checked = True
                        click.Invoke(box, {New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0)})
                    Next
-                   form.CheckBox_X_MagorGrid.Checked = False
-                   click.Invoke(form.CheckBox_X_MagorGrid, {New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0)})
+                   form.CheckBox_X_MajorGrid.Checked = False
+                   click.Invoke(form.CheckBox_X_MajorGrid, {New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0)})
                    For Each area In {"CHA", "CHB", "CHC", "CHT"}
                        Assert.False(form.Chart1.ChartAreas(area).AxisX.MajorGrid.Enabled)
                        Assert.True(form.Chart1.ChartAreas(area).AxisY.MinorGrid.Enabled)

@@ -92,11 +92,11 @@ Public Class TestTabTests
                        Assert.Equal({"0.5", "3", "0.25"}, Texts(form, "TextBox_WAIVER" & T, "TextBox_INCREMENTS" & T, "TextBox_STEADY_STATE" & T))
                        PlotTab(form, n)
                        Dim area = Find(Of DataVisualization.Charting.Chart)(form, "Chart" & T).ChartAreas("ChartArea" & T)
-                       For Each grid In {"X_Mg", "Xmg", "Y_Mg", "Ymg"}
+                       For Each grid In {"X_MajorGrid", "X_MinorGrid", "Y_MajorGrid", "Y_MinorGrid"}
                            Find(Of CheckBox)(form, "CheckBox_" & grid & T).Checked = True
                        Next
                        Assert.True(area.AxisX.MajorGrid.Enabled AndAlso area.AxisX.MinorGrid.Enabled AndAlso area.AxisY.MajorGrid.Enabled AndAlso area.AxisY.MinorGrid.Enabled)
-                       Find(Of CheckBox)(form, "CheckBox_X_Mg" & T).Checked = False
+                       Find(Of CheckBox)(form, "CheckBox_X_MajorGrid" & T).Checked = False
                        Assert.False(area.AxisX.MajorGrid.Enabled)
                        Find(Of TextBox)(form, "TextBox_Ymin" & T).Text = "-4"
                        Find(Of TextBox)(form, "TextBox_Ymax" & T).Text = "44"
