@@ -389,8 +389,4 @@ Partial Public Class GARVEVEL_APP
 
     End Sub
 
-#Region "FORM DESIGN"
-
-#End Region
-
 End Class

@@ -16,18 +16,6 @@ Partial Public Class GARVEVEL_APP
     Dim input_string As String
     Dim output_string As String
     Dim T1_y_min_abs, T1_y_max_abs As Double
-    '' TEST 1
-    ''''''''''''''''
-#Region "GUI ELEMENTS"
-
-    '' TEST 1
-    ''''''''''''''''
-#Region "GUI ELEMENTS TEST 1"
-
-#End Region
-
-#End Region
-
 
     '' TEST 1
     ''''''''''''''''

@@ -10,12 +10,6 @@ Partial Public Class GARVEVEL_APP
 
 #Region "DECLARATION"
 
-    'Class
-
-    'ENG
-
-    'OPEN
-
     Private T6_y_min_abs As Double
     Private T6_y_max_abs As Double
 #End Region
@@ -142,8 +136,6 @@ Partial Public Class GARVEVEL_APP
 
 #Region "T6"
 
-#Region "UART"
-#End Region
     ''' <summary>
     ''' The four channel boxes behave as a radio group that allows none. Unchecking the others
     ''' re-enters their handlers, which act only on True, so this does not loop.
