@@ -252,7 +252,6 @@ Partial Public Class GARVEVEL_APP
                         End If
 
                     Loop
-                    sr.Close()
                 End Using
             End If
 

@@ -193,7 +193,6 @@ Partial Public Class GARVEVEL_APP
                         Else : line = lReader.ReadLine()
                         End If
                     End While
-                    lReader.Close()
                 End Using
             End If
         Catch ex As Exception

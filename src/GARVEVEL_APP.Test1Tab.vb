@@ -92,7 +92,6 @@ Partial Public Class GARVEVEL_APP
 
                     End While
 
-                    reader.Close()
                 End Using
 
             End If

@@ -197,7 +197,6 @@ Partial Public Class GARVEVEL_APP
                             line = fileReader.ReadLine
                         End If
                     End While
-                    fileReader.Close()
                 End Using
             End If
         Catch ex As Exception

@@ -219,7 +219,6 @@ Partial Public Class GARVEVEL_APP
                             line = file.ReadLine
                         End If
                     End While
-                    file.Close()
                 End Using
             End If
         Catch ex As Exception

@@ -274,7 +274,6 @@ Partial Public Class GARVEVEL_APP
                             line = objReader.ReadLine()  'read-------------------
                         End If
                     Loop
-                    objReader.Close()
                 End Using
             End If
         Catch ex As Exception

@@ -238,7 +238,6 @@ Partial Public Class GARVEVEL_APP
                         End If
                     Loop
 
-                    objReader.Close()
                 End Using
             End If
         Catch ex As Exception

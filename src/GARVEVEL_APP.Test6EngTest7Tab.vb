@@ -192,7 +192,6 @@ Partial Public Class GARVEVEL_APP
                             line = StreamReader1.ReadLine
                         End If
                     Loop
-                    StreamReader1.Close()
                 End Using
             End If
 

@@ -201,7 +201,6 @@ Partial Public Class GARVEVEL_APP
                         End If
                     End While
 
-                    fileReader.Close()
                 End Using
             End If
         Catch ex As Exception
